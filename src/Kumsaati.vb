@@ -1,0 +1,6 @@
+''' <summary>
+''' Maroon background equals TransparencyKey, so only the borderless logo shows.
+''' </summary>
+Public Class Kumsaati
+
+End Class
