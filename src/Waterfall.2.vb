@@ -3,29 +3,29 @@ Imports Excel = Microsoft.Office.Interop.Excel
 Partial Module Waterfall
 
     Private Sub tabloyazdir(ByVal zz As Integer)
-        ' Row wfsayac holds this chart's colours as ARGB integer text in columns 5-7. A sheet
-        ' named "Waterfall" must exist.
-        Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(wfsayac, 5).Value = rx1(wfsayac).ToArgb.ToString
-        Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(wfsayac, 6).Value = rx2(wfsayac).ToArgb.ToString
-        Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(wfsayac, 7).Value = rx3(wfsayac).ToArgb.ToString
+        ' Row wfsayac holds this chart's colours as ARGB integer text in columns 5-7 of the "…"
+        ' helper sheet.
+        Globals.ThisAddIn.Application.Worksheets("…").Cells(wfsayac, 5).Value = rx1(wfsayac).ToArgb.ToString
+        Globals.ThisAddIn.Application.Worksheets("…").Cells(wfsayac, 6).Value = rx2(wfsayac).ToArgb.ToString
+        Globals.ThisAddIn.Application.Worksheets("…").Cells(wfsayac, 7).Value = rx3(wfsayac).ToArgb.ToString
 
         ss = sira
 
         If zz = 1 Then
             For i As Integer = 1 To ilkalan(wfsayac).Rows.Count
-                Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)), 11).Value = yazilar(wfsayac, i, 1)
-                Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)), 12).Value = sayilar(wfsayac, i, 3)
-                Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)), 13).Value = sayilar(wfsayac, i, 4)
-                Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)), 10).Value = yazilar(wfsayac, i, 2)
+                Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)), 11).Value = yazilar(wfsayac, i, 1)
+                Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)), 12).Value = sayilar(wfsayac, i, 3)
+                Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)), 13).Value = sayilar(wfsayac, i, 4)
+                Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)), 10).Value = yazilar(wfsayac, i, 2)
                 If i > 1 And i < ilkalan(wfsayac).Rows.Count Then
                     ' A zero end value is swapped for ±0.00123, signed like column 12, so the bar
                     ' stays visible. Only interior rows get this, never the first or last row of a
                     ' block.
                     If sayilar(wfsayac, i, 4) = 0 Then
                         If sayilar(wfsayac, i, 3) < 0 Then
-                            Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)), 13).Value = -0.00123
+                            Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)), 13).Value = -0.00123
                         Else
-                            Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)), 13).Value = 0.00123
+                            Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)), 13).Value = 0.00123
                         End If
                     End If
                 End If
@@ -41,16 +41,16 @@ Partial Module Waterfall
             ' Later series skip source row 1 and shift up by zz-1 so each block follows the
             ' previous one. With sira=10 and 5 rows, zz=1 fills rows 11-15 and zz=2 fills 16-19.
             For i As Integer = 2 To ilkalan(wfsayac).Rows.Count
-                Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)) - (zz - 1), 11).Value = yazilar(wfsayac, i, 1)
-                Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)) - (zz - 1), 12).Value = sayilar(wfsayac, i, 3)
-                Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)) - (zz - 1), 13).Value = sayilar(wfsayac, i, 4)
-                Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)) - (zz - 1), 10).Value = yazilar(wfsayac, i, 2)
+                Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)) - (zz - 1), 11).Value = yazilar(wfsayac, i, 1)
+                Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)) - (zz - 1), 12).Value = sayilar(wfsayac, i, 3)
+                Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)) - (zz - 1), 13).Value = sayilar(wfsayac, i, 4)
+                Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)) - (zz - 1), 10).Value = yazilar(wfsayac, i, 2)
                 If i > 2 And i < ilkalan(wfsayac).Rows.Count Then
                     If sayilar(wfsayac, i, 4) = 0 Then
                         If sayilar(wfsayac, i, 3) < 0 Then
-                            Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)) - (zz - 1), 13).Value = -0.00123
+                            Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)) - (zz - 1), 13).Value = -0.00123
                         Else
-                            Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)) - (zz - 1), 13).Value = 0.00123
+                            Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + i + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)) - (zz - 1), 13).Value = 0.00123
                         End If
                     End If
                 End If
@@ -64,12 +64,12 @@ Partial Module Waterfall
         If zz = ilkalan(wfsayac).Columns.Count - 2 Then
 
 
-            sx(wfsayac) = Globals.ThisAddIn.Application.Range(Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(sira + 1, 10), Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(sira + ilkalan(wfsayac).Rows.Count + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)) - (zz - 1), 10))
+            sx(wfsayac) = Globals.ThisAddIn.Application.Range(Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + 1, 10), Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + ilkalan(wfsayac).Rows.Count + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)) - (zz - 1), 10))
             ' Uses the number format of the source's second row and second column for columns
             ' 11-15.
-            Globals.ThisAddIn.Application.Range(Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(sira + 1, 11), Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(sira + ilkalan(wfsayac).Rows.Count + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)) - (zz - 1), 15)).NumberFormat = ilkalan(wfsayac).Item(2)(2).numberformat
-            sonalan(wfsayac) = Globals.ThisAddIn.Application.Worksheets("Waterfall").Range(Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(sira + 1, 11), Globals.ThisAddIn.Application.Worksheets("Waterfall").Cells(sira + ilkalan(wfsayac).Rows.Count + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)) - (zz - 1), 15))
-            sonsayfa(wfsayac) = Globals.ThisAddIn.Application.Worksheets("Waterfall")
+            Globals.ThisAddIn.Application.Range(Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + 1, 11), Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + ilkalan(wfsayac).Rows.Count + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)) - (zz - 1), 15)).NumberFormat = ilkalan(wfsayac).Item(2)(2).numberformat
+            sonalan(wfsayac) = Globals.ThisAddIn.Application.Worksheets("…").Range(Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + 1, 11), Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + ilkalan(wfsayac).Rows.Count + ((zz - 1) * (ilkalan(wfsayac).Rows.Count)) - (zz - 1), 15))
+            sonsayfa(wfsayac) = Globals.ThisAddIn.Application.Worksheets("…")
 
         End If
 

@@ -4,54 +4,6 @@ Imports Microsoft.Office.Core
 
 
 Partial Module Waterfall
-    Private WithEvents graf2 As Excel.Chart
-    Private WithEvents graf3 As Excel.Chart
-    Private WithEvents graf4 As Excel.Chart
-    Private WithEvents graf5 As Excel.Chart
-    Private WithEvents graf6 As Excel.Chart
-    Private WithEvents graf7 As Excel.Chart
-    Private WithEvents graf8 As Excel.Chart
-    Private WithEvents graf9 As Excel.Chart
-    Private WithEvents graf10 As Excel.Chart
-    Private WithEvents graf11 As Excel.Chart
-    Private WithEvents graf12 As Excel.Chart
-    Private WithEvents graf13 As Excel.Chart
-    Private WithEvents graf14 As Excel.Chart
-    Private WithEvents graf15 As Excel.Chart
-    Private WithEvents graf16 As Excel.Chart
-    Private WithEvents graf17 As Excel.Chart
-    Private WithEvents graf18 As Excel.Chart
-    Private WithEvents graf19 As Excel.Chart
-    Private WithEvents graf20 As Excel.Chart
-    Private WithEvents graf21 As Excel.Chart
-    Private WithEvents graf22 As Excel.Chart
-    Private WithEvents graf23 As Excel.Chart
-    Private WithEvents graf24 As Excel.Chart
-    Private WithEvents graf25 As Excel.Chart
-    Private WithEvents graf26 As Excel.Chart
-    Private WithEvents graf27 As Excel.Chart
-    Private WithEvents graf28 As Excel.Chart
-    Private WithEvents graf29 As Excel.Chart
-    Private WithEvents graf30 As Excel.Chart
-    Private WithEvents graf31 As Excel.Chart
-    Private WithEvents graf32 As Excel.Chart
-    Private WithEvents graf33 As Excel.Chart
-    Private WithEvents graf34 As Excel.Chart
-    Private WithEvents graf35 As Excel.Chart
-    Private WithEvents graf36 As Excel.Chart
-    Private WithEvents graf37 As Excel.Chart
-    Private WithEvents graf38 As Excel.Chart
-    Private WithEvents graf39 As Excel.Chart
-    Private WithEvents graf40 As Excel.Chart
-    Private WithEvents graf41 As Excel.Chart
-    Private WithEvents graf42 As Excel.Chart
-    Private WithEvents graf43 As Excel.Chart
-    Private WithEvents graf44 As Excel.Chart
-    Private WithEvents graf45 As Excel.Chart
-    Private WithEvents graf46 As Excel.Chart
-    Private WithEvents graf47 As Excel.Chart
-    Private WithEvents graf48 As Excel.Chart
-    Private WithEvents graf49 As Excel.Chart
 
     Public Sub yeniacilis()
         Dim sayichart, bb, cc, dd, ee, gg As Integer
@@ -242,151 +194,151 @@ Partial Module Waterfall
     ''' Each handler passes the slot that yeniacilis used for the same field, so hadi reads the
     ''' ranges and colours stored for that chart.
     ''' </summary>
-    Public Sub graf1_Calculate()
+    Public Sub graf1_Calculate() Handles graf1.Calculate
         hadi(1, graf1)
     End Sub
-    Public Sub graf2_Calculate()
+    Public Sub graf2_Calculate() Handles graf2.Calculate
         hadi(2, graf2)
     End Sub
-    Public Sub graf3_Calculate()
+    Public Sub graf3_Calculate() Handles graf3.Calculate
         hadi(3, graf3)
     End Sub
-    Public Sub graf4_Calculate()
+    Public Sub graf4_Calculate() Handles graf4.Calculate
         hadi(4, graf4)
     End Sub
-    Public Sub graf5_Calculate()
+    Public Sub graf5_Calculate() Handles graf5.Calculate
         hadi(5, graf5)
     End Sub
-    Public Sub graf6_Calculate()
+    Public Sub graf6_Calculate() Handles graf6.Calculate
         hadi(6, graf6)
     End Sub
-    Public Sub graf7_Calculate()
+    Public Sub graf7_Calculate() Handles graf7.Calculate
         hadi(7, graf7)
     End Sub
-    Public Sub graf8_Calculate()
+    Public Sub graf8_Calculate() Handles graf8.Calculate
         hadi(8, graf8)
     End Sub
-    Public Sub graf9_Calculate()
+    Public Sub graf9_Calculate() Handles graf9.Calculate
         hadi(9, graf9)
     End Sub
-    Public Sub graf10_Calculate()
+    Public Sub graf10_Calculate() Handles graf10.Calculate
         hadi(10, graf10)
     End Sub
-    Public Sub graf11_Calculate()
+    Public Sub graf11_Calculate() Handles graf11.Calculate
         hadi(11, graf11)
     End Sub
-    Public Sub graf12_Calculate()
+    Public Sub graf12_Calculate() Handles graf12.Calculate
         hadi(12, graf12)
     End Sub
-    Public Sub graf13_Calculate()
+    Public Sub graf13_Calculate() Handles graf13.Calculate
         hadi(13, graf13)
     End Sub
-    Public Sub graf14_Calculate()
+    Public Sub graf14_Calculate() Handles graf14.Calculate
         hadi(14, graf14)
     End Sub
-    Public Sub graf15_Calculate()
+    Public Sub graf15_Calculate() Handles graf15.Calculate
         hadi(15, graf15)
     End Sub
-    Public Sub graf16_Calculate()
+    Public Sub graf16_Calculate() Handles graf16.Calculate
         hadi(16, graf16)
     End Sub
-    Public Sub graf17_Calculate()
+    Public Sub graf17_Calculate() Handles graf17.Calculate
         hadi(17, graf17)
     End Sub
-    Public Sub graf18_Calculate()
+    Public Sub graf18_Calculate() Handles graf18.Calculate
         hadi(18, graf18)
     End Sub
-    Public Sub graf19_Calculate()
+    Public Sub graf19_Calculate() Handles graf19.Calculate
         hadi(19, graf19)
     End Sub
-    Public Sub graf20_Calculate()
+    Public Sub graf20_Calculate() Handles graf20.Calculate
         hadi(20, graf20)
     End Sub
-    Public Sub graf21_Calculate()
+    Public Sub graf21_Calculate() Handles graf21.Calculate
         hadi(21, graf21)
     End Sub
-    Public Sub graf22_Calculate()
+    Public Sub graf22_Calculate() Handles graf22.Calculate
         hadi(22, graf22)
     End Sub
-    Public Sub graf23_Calculate()
+    Public Sub graf23_Calculate() Handles graf23.Calculate
         hadi(23, graf23)
     End Sub
-    Public Sub graf24_Calculate()
+    Public Sub graf24_Calculate() Handles graf24.Calculate
         hadi(24, graf24)
     End Sub
-    Public Sub graf25_Calculate()
+    Public Sub graf25_Calculate() Handles graf25.Calculate
         hadi(25, graf25)
     End Sub
-    Public Sub graf26_Calculate()
+    Public Sub graf26_Calculate() Handles graf26.Calculate
         hadi(26, graf26)
     End Sub
-    Public Sub graf27_Calculate()
+    Public Sub graf27_Calculate() Handles graf27.Calculate
         hadi(27, graf27)
     End Sub
-    Public Sub graf28_Calculate()
+    Public Sub graf28_Calculate() Handles graf28.Calculate
         hadi(28, graf28)
     End Sub
-    Public Sub graf29_Calculate()
+    Public Sub graf29_Calculate() Handles graf29.Calculate
         hadi(29, graf29)
     End Sub
-    Public Sub graf30_Calculate()
+    Public Sub graf30_Calculate() Handles graf30.Calculate
         hadi(30, graf30)
     End Sub
-    Public Sub graf31_Calculate()
+    Public Sub graf31_Calculate() Handles graf31.Calculate
         hadi(31, graf31)
     End Sub
-    Public Sub graf32_Calculate()
+    Public Sub graf32_Calculate() Handles graf32.Calculate
         hadi(32, graf32)
     End Sub
-    Public Sub graf33_Calculate()
+    Public Sub graf33_Calculate() Handles graf33.Calculate
         hadi(33, graf33)
     End Sub
-    Public Sub graf34_Calculate()
+    Public Sub graf34_Calculate() Handles graf34.Calculate
         hadi(34, graf34)
     End Sub
-    Public Sub graf35_Calculate()
+    Public Sub graf35_Calculate() Handles graf35.Calculate
         hadi(35, graf35)
     End Sub
-    Public Sub graf36_Calculate()
+    Public Sub graf36_Calculate() Handles graf36.Calculate
         hadi(36, graf36)
     End Sub
-    Public Sub graf37_Calculate()
+    Public Sub graf37_Calculate() Handles graf37.Calculate
         hadi(37, graf37)
     End Sub
-    Public Sub graf38_Calculate()
+    Public Sub graf38_Calculate() Handles graf38.Calculate
         hadi(38, graf38)
     End Sub
-    Public Sub graf39_Calculate()
+    Public Sub graf39_Calculate() Handles graf39.Calculate
         hadi(39, graf39)
     End Sub
-    Public Sub graf40_Calculate()
+    Public Sub graf40_Calculate() Handles graf40.Calculate
         hadi(40, graf40)
     End Sub
-    Public Sub graf41_Calculate()
+    Public Sub graf41_Calculate() Handles graf41.Calculate
         hadi(41, graf41)
     End Sub
-    Public Sub graf42_Calculate()
+    Public Sub graf42_Calculate() Handles graf42.Calculate
         hadi(42, graf42)
     End Sub
-    Public Sub graf43_Calculate()
+    Public Sub graf43_Calculate() Handles graf43.Calculate
         hadi(43, graf43)
     End Sub
-    Public Sub graf44_Calculate()
+    Public Sub graf44_Calculate() Handles graf44.Calculate
         hadi(44, graf44)
     End Sub
-    Public Sub graf45_Calculate()
+    Public Sub graf45_Calculate() Handles graf45.Calculate
         hadi(45, graf45)
     End Sub
-    Public Sub graf46_Calculate()
+    Public Sub graf46_Calculate() Handles graf46.Calculate
         hadi(46, graf46)
     End Sub
-    Public Sub graf47_Calculate()
+    Public Sub graf47_Calculate() Handles graf47.Calculate
         hadi(47, graf47)
     End Sub
-    Public Sub graf48_Calculate()
+    Public Sub graf48_Calculate() Handles graf48.Calculate
         hadi(48, graf48)
     End Sub
-    Public Sub graf49_Calculate()
+    Public Sub graf49_Calculate() Handles graf49.Calculate
         hadi(49, graf49)
     End Sub
     ''' <summary>

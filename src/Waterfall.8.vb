@@ -25,10 +25,10 @@ Partial Module Waterfall
             ' Only rows 2 to sonsuts-1 are linked, so the first and last rows of the selection are
             ' skipped. The sheet name is wrapped in apostrophes so that names containing spaces
             ' still form a valid reference.
-            Globals.ThisAddIn.Application.Worksheets("...").Cells(sira + i, 14) = "=+'" + ilksayfa(wfsayac).Name + "'!" + ilkalan(wfsayac)(2)(i).Address
+            Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + i, 14) = "=+'" + ilksayfa(wfsayac).Name + "'!" + ilkalan(wfsayac)(2)(i).Address
             ' Every helper cell takes the number format of row 2 of the source range, so they all
             ' display alike.
-            Globals.ThisAddIn.Application.Worksheets("...").Cells(sira + i, 14).numberformat = ilkalan(wfsayac)(2)(2).numberformat
+            Globals.ThisAddIn.Application.Worksheets("…").Cells(sira + i, 14).numberformat = ilkalan(wfsayac)(2)(2).numberformat
         Next i
         ' sira marks where the next chart's helper rows begin. It is written to I1 so the position
         ' persists with the workbook. For example, with sira 10 and sonsuts 8, rows 12 to 17 are
@@ -62,10 +62,10 @@ Partial Module Waterfall
         ' Row wfsayac of the register holds this slot: its number, its chart name, a link to the
         ' source range and a link to the helper range. Running the same slot again overwrites that
         ' row.
-        Globals.ThisAddIn.Application.Worksheets("...").cells(wfsayac, 1) = wfsayac.ToString
-        Globals.ThisAddIn.Application.Worksheets("...").cells(wfsayac, 2) = "PXWF" & wfsayac.ToString
-        Globals.ThisAddIn.Application.Worksheets("...").cells(wfsayac, 3) = "=+'" & ilksayfa(wfsayac).Name & "'!" & ilkalan(wfsayac).Address
-        Globals.ThisAddIn.Application.Worksheets("...").cells(wfsayac, 4) = "=+" & sonalan(wfsayac).Address
+        Globals.ThisAddIn.Application.Worksheets("…").cells(wfsayac, 1) = wfsayac.ToString
+        Globals.ThisAddIn.Application.Worksheets("…").cells(wfsayac, 2) = "PXWF" & wfsayac.ToString
+        Globals.ThisAddIn.Application.Worksheets("…").cells(wfsayac, 3) = "=+'" & ilksayfa(wfsayac).Name & "'!" & ilkalan(wfsayac).Address
+        Globals.ThisAddIn.Application.Worksheets("…").cells(wfsayac, 4) = "=+" & sonalan(wfsayac).Address
 
         With graf(wfsayac)
             .Legend.Delete()

@@ -6,14 +6,6 @@ Imports Microsoft.Office.Core.MsoTriState
 
 Module Waterfall
     Dim renk As Color
-    Dim ilkalan() As Interop.Excel.Range
-    Dim sonalan() As Interop.Excel.Range
-    Dim rx1() As Color
-    Dim rx2() As Color
-    Dim rx3() As Color
-    Dim wfsayac As Integer
-    Dim sayilar(,,) As Double
-    Dim yazilar(,,) As String
     Public Sub tabloyenile2()
         For a = 2 To ilkalan(wfsayac).Rows.Count
             sonalan(wfsayac)(1)(a - 1).value = yazilar(wfsayac, a, 1)

@@ -1,0 +1,4 @@
+''' <summary>Shows the abou41 picture.</summary>
+Public Class About
+
+End Class

@@ -1,0 +1,54 @@
+Imports System.Windows.Forms
+''' <summary>
+''' Waterfall options. The colours and the two check boxes are Shared because the waterfall code
+''' reads them from the class, not from this instance.
+''' </summary>
+Public Class DialogWF
+
+    Public Shared renkwf1 As Color = Color.SteelBlue
+    Public Shared renkwf2 As Color = Color.ForestGreen
+    Public Shared renkwf3 As Color = Color.Firebrick
+    Public Shared lab As Boolean = False
+    Public Shared ys1 As Boolean = False
+
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        lab = CheckBox1.Checked
+        ys1 = CheckBox2.Checked
+        Dim kum As New Kumsaati
+        kum.Show()
+        kum.Refresh()
+        Waterfall.kontrol()
+        kum.Close()
+        kapat()
+    End Sub
+
+    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
+        kapat()
+    End Sub
+
+    ''' <summary>Each colour button opens a colour picker and shows the chosen colour.</summary>
+    Private Sub renk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click, Button2.Click, Button3.Click
+        Dim secici As New ColorDialog
+        secici.Color = CType(sender, Button).BackColor
+        If secici.ShowDialog() = DialogResult.OK Then
+            CType(sender, Button).BackColor = secici.Color
+            renkwf1 = Button1.BackColor
+            renkwf2 = Button2.BackColor
+            renkwf3 = Button3.BackColor
+        End If
+    End Sub
+
+    ''' <summary>Closing with the window's X only hides the form, so the ribbon can show it again.</summary>
+    Private Sub DialogWF_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            kapat()
+        End If
+    End Sub
+
+    Private Sub kapat()
+        Me.Visible = False
+        ThisAddIn.menuacik = False
+        Globals.Ribbons.Ribbon1.dlg1 = False
+    End Sub
+End Class

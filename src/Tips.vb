@@ -1,0 +1,8 @@
+''' <summary>The tips h1..h7 of the current language; dil2 fills the labels.</summary>
+Public Class Tips
+
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+End Class

@@ -1,0 +1,67 @@
+Imports System.Windows.Forms
+Imports Microsoft.Office.Interop.Excel
+
+''' <summary>Starts Excel as the example does, and answers the message boxes a click raises.</summary>
+Friend Module Host
+
+    ''' <summary>The example's start on a workbook file made of the given records (a new workbook when none).</summary>
+    Function Start(Optional ByVal records As String() = Nothing, Optional ByVal version As String = "14.0") As ExcelWindow
+        ThisAddIn.menuacik = False
+        Dim path As String = Nothing
+        If records IsNot Nothing Then
+            path = IO.Path.GetTempFileName()
+            IO.File.WriteAllLines(path, records.Select(Function(r) r.Replace("|", vbTab)))
+        End If
+        Return ExcelHost.Program.Start(path, version)
+    End Function
+
+    ReadOnly Property App As Microsoft.Office.Interop.Excel.Application
+        Get
+            Return Globals.ThisAddIn.Application
+        End Get
+    End Property
+
+    ReadOnly Property Sheet As Worksheet
+        Get
+            Return App.ActiveSheet
+        End Get
+    End Property
+
+    Sub Click(ByVal button As Microsoft.Office.Tools.Ribbon.RibbonButton)
+        button.PerformClick()
+    End Sub
+
+    ''' <summary>Runs an action and closes each modal window it opens, returning their texts.</summary>
+    Function Modals(ByVal action As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList()
+                                       If f.Modal Then
+                                           seen.Add(FormText(f))
+                                           f.DialogResult = DialogResult.OK
+                                           f.Close()
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+        End Try
+        Return seen
+    End Function
+
+    ''' <summary>A form's caption and the texts it shows.</summary>
+    Function FormText(ByVal f As Form) As String
+        Dim texts As New List(Of String) From {f.Text}
+        For Each c As Control In f.Controls
+            texts.Add(c.Text)
+        Next
+        For Each fi In f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(String))
+            texts.Add(CStr(fi.GetValue(f)))
+        Next
+        Return String.Join("|", texts.Where(Function(t) Not String.IsNullOrEmpty(t)))
+    End Function
+End Module
