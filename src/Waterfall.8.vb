@@ -134,16 +134,16 @@ Partial Module Waterfall
                     renk = rx3(wfsayac)
                 End If
 
-                ' Here the flag is read at index j, while sayilar is read at j+1. An "A" or "B"
-                ' flag recolours the previous point of series 1 instead of hiding point j.
-                If (yazilar(wfsayac, j, 2) = "A" Or yazilar(wfsayac, j, 2) = "B") Then
-                    .SeriesCollection(1).Points(j - 1).Fill.Visible = MsoTriState.msoTrue
-                    .SeriesCollection(1).Points(j - 1).Format.Line.ForeColor.RGB = RGB(0, 0, 0)
+                ' Point j shows source row j+1, so its flag is read at j+1 like sayilar. An "A"
+                ' or "B" flag fills point j of series 1 instead of hiding it.
+                If (yazilar(wfsayac, j + 1, 2) = "A" Or yazilar(wfsayac, j + 1, 2) = "B") Then
+                    .SeriesCollection(1).Points(j).Fill.Visible = MsoTriState.msoTrue
+                    .SeriesCollection(1).Points(j).Format.Line.ForeColor.RGB = RGB(0, 0, 0)
 
-                    If (yazilar(wfsayac, j, 2) = "A") Then
-                        .SeriesCollection(1).Points(j - 1).Format.Fill.ForeColor.RGB = rx2(wfsayac)
+                    If (yazilar(wfsayac, j + 1, 2) = "A") Then
+                        .SeriesCollection(1).Points(j).Format.Fill.ForeColor.RGB = rx2(wfsayac)
                     Else
-                        .SeriesCollection(1).Points(j - 1).Format.Fill.ForeColor.RGB = rx3(wfsayac)
+                        .SeriesCollection(1).Points(j).Format.Fill.ForeColor.RGB = rx3(wfsayac)
                     End If
                 Else
                     .SeriesCollection(1).Points(j).Fill.Visible = MsoTriState.msoFalse
@@ -159,10 +159,10 @@ Partial Module Waterfall
                 .SeriesCollection(1).DataLabels.ShowCategoryName = True
                 .SeriesCollection(1).DataLabels.ShowValue = False
                 .SeriesCollection(1).points(1).DataLabel.ShowValue = True
-                .SeriesCollection(1).points(sonsuts).DataLabel.ShowValue = True
+                .SeriesCollection(1).points(sonsuts - 1).DataLabel.ShowValue = True
                 .SeriesCollection(1).datalabels.font.size = 8
                 .SeriesCollection(1).points(1).datalabel.font.size = 10
-                .SeriesCollection(1).points(sonsuts).datalabel.font.size = 10
+                .SeriesCollection(1).points(sonsuts - 1).datalabel.font.size = 10
                 .SeriesCollection(1).DataLabels.Position = XlDataLabelPosition.xlLabelPositionInsideEnd
             End If
         End With
