@@ -8,11 +8,11 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class ExcelWindow
         Inherits Form
         Private ReadOnly app As Application
-        Private ReadOnly ribbonTabs As New TabControl With {.Dock = DockStyle.Top, .Height = 118}
+        Private ReadOnly ribbonTabs As New TabControl With {.Dock = DockStyle.Top, .Height = 150}
         Private ReadOnly tools As New ToolStrip With {.Dock = DockStyle.Top}
         Private ReadOnly addressLabel As New ToolStripLabel("")
         Private ReadOnly grid As New DataGridView With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False, .AllowUserToDeleteRows = False, .RowHeadersWidth = 50}
-        Private ReadOnly sheetTabs As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 30}
+        Private ReadOnly sheetTabs As New ToolStrip With {.Dock = DockStyle.Top}
         Private ReadOnly charts As New TreeView With {.Dock = DockStyle.Right, .Width = 340}
         Private ReadOnly tips As New ToolTip()
         Private ReadOnly refreshTimer As New Timer With {.Interval = 150}
@@ -21,7 +21,7 @@ Namespace Microsoft.Office.Interop.Excel
         Public Sub New(ByVal app As Application)
             Me.app = app
             Text = "Excel"
-            Size = New Size(1100, 720)
+            ClientSize = New Size(1240, 740)
             Dim saveButton As New ToolStripButton("Save")
             AddHandler saveButton.Click, Sub() SaveWorkbook()
             tools.Items.Add(saveButton)
@@ -77,11 +77,12 @@ Namespace Microsoft.Office.Interop.Excel
                     Dim page As New TabPage(t.Label)
                     Dim flow As New FlowLayoutPanel With {.Dock = DockStyle.Fill}
                     For Each g In t.Groups
-                        Dim box As New GroupBox With {.Text = g.Label, .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink}
-                        Dim inner As New FlowLayoutPanel With {.AutoSize = True, .Dock = DockStyle.Fill, .FlowDirection = FlowDirection.LeftToRight, .MaximumSize = New Size(520, 80)}
-                        For Each b In g.Items.OfType(Of RibbonButton)()
+                        Dim buttons = g.Items.OfType(Of RibbonButton)().ToList()
+                        Dim box As New GroupBox With {.Text = g.Label, .Size = New Size(CInt(Math.Ceiling(buttons.Count / 3.0)) * 112 + 12, 118)}
+                        Dim inner As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .FlowDirection = FlowDirection.TopDown, .WrapContents = True}
+                        For Each b In buttons
                             Dim rb = b
-                            Dim btn As New Button With {.Text = b.Label, .AutoSize = True, .Name = b.Name}
+                            Dim btn As New Button With {.Text = b.Label, .Size = New Size(106, 27), .Name = b.Name}
                             tips.SetToolTip(btn, b.ScreenTip)
                             AddHandler btn.Click, Sub() rb.PerformClick()
                             inner.Controls.Add(btn)
@@ -155,14 +156,14 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Private Sub FillSheetTabs()
-            sheetTabs.Controls.Clear()
+            sheetTabs.Items.Clear()
+            sheetTabs.Items.Add(New ToolStripLabel("Sheets:"))
             For Each s In app.ActiveWorkbook.Sheets
                 If TypeOf s Is Worksheet AndAlso CType(s, Worksheet).Visible <> XlSheetVisibility.xlSheetVisible Then Continue For
                 Dim target = s
-                Dim b As New Button With {.Text = s.Name, .AutoSize = True, .FlatStyle = FlatStyle.Flat}
-                If s Is app.ActiveSheet Then b.BackColor = Color.White
+                Dim b As New ToolStripButton(CStr(s.Name)) With {.Checked = s Is app.ActiveSheet}
                 AddHandler b.Click, Sub() target.Activate()
-                sheetTabs.Controls.Add(b)
+                sheetTabs.Items.Add(b)
             Next
         End Sub
 
@@ -178,7 +179,7 @@ Namespace Microsoft.Office.Interop.Excel
                     Dim values = s.ValueList()
                     For i = 1 To values.Count
                         Dim p = CType(s.Points(i), Point)
-                        Dim fill = If(CInt(p.Fill.Visible) = 0, "no fill", "fill #" & CInt(p.Format.Fill.ForeColor.RGB).ToString("X6"))
+                        Dim fill = If(CInt(p.Fill.Visible) = 0, "no fill", "fill " & ColourName(p.Format.Fill.ForeColor.RGB))
                         Dim label = If(p.HasDataLabel, "  label """ & p.DataLabel.ShownText & """", "")
                         sn.Nodes.Add(s.Category(i) & ": " & Calculator.FormulaText(values(i - 1)) & "  " & fill & label)
                     Next
@@ -187,6 +188,12 @@ Namespace Microsoft.Office.Interop.Excel
             Next
             charts.EndUpdate()
         End Sub
+
+        Private Shared Function ColourName(ByVal ole As Integer) As String
+            If ole = -1 Then Return "automatic"
+            Dim c = ColorTranslator.FromOle(ole)
+            Return "#" & c.R.ToString("X2") & c.G.ToString("X2") & c.B.ToString("X2")
+        End Function
 
         Private Sub GridSelectionChanged(ByVal sender As Object, ByVal e As EventArgs)
             If filling OrElse Sheet Is Nothing OrElse grid.SelectedCells.Count = 0 Then Return

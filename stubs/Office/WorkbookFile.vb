@@ -6,7 +6,7 @@
 '   pivot  NAME A1:C5 ROWLAYOUT INGRIDDROPZONES
 '   chart  NAME TYPE SOURCE        a chart object on the sheet above
 '   chartsheet NAME TYPE SOURCE    a chart sheet
-'   series NAME TYPE AXISGROUP VALUES XVALUES BUBBLESIZES   only for charts without a source
+'   series NAME TYPE AXISGROUP VALUES XVALUES BUBBLESIZES   values only used when the chart has no source
 '   point  SERIES INDEX FILLVISIBLE FILLRGB LINEVISIBLE LINERGB HASLABEL LABELFORMULA SHOWVALUE SHOWCATEGORY LABELTEXT
 '   active NAME
 ' Ranges carry their sheet ('Sheet name'!$A$1:$B$2); lists of values are joined with ";".
@@ -108,7 +108,7 @@ Namespace Microsoft.Office.Interop.Excel
             Dim n = 0
             For Each s In ch.SeriesList
                 n += 1
-                If ch.Source Is Nothing Then add({"series", s.NameSource, CInt(s.ChartType), CInt(s.AxisGroup), SourceText(s.ValuesSource), SourceText(s.XValuesSource), SourceText(s.BubbleSource)})
+                add({"series", s.NameSource, CInt(s.ChartType), CInt(s.AxisGroup), SourceText(s.ValuesSource), SourceText(s.XValuesSource), SourceText(s.BubbleSource)})
                 For Each p In s.FormattedPoints
                     Dim l = p.DataLabel
                     add({"point", n, p.Index, CInt(p.Fill.Visible), p.Format.Fill.ForeColor.RGB, CInt(p.Format.Line.Visible), p.Format.Line.ForeColor.RGB, p.HasDataLabel, If(l.FormulaSource, ""), l.ShowValue, l.ShowCategoryName, l.ShownText})
@@ -128,6 +128,7 @@ Namespace Microsoft.Office.Interop.Excel
             Dim ws As Worksheet = Nothing
             Dim ch As Chart = Nothing
             Dim pending As New List(Of Action)
+            Dim lastChart As Chart = Nothing, seriesCount = 0
             Dim active = ""
             For Each raw In File.ReadAllLines(path, Encoding.UTF8)
                 If raw.Trim() = "" OrElse raw.StartsWith("#") Then Continue For
@@ -175,10 +176,20 @@ Namespace Microsoft.Office.Interop.Excel
                         If src <> "" Then pending.Add(Sub() c.SetSourceData(ParseSource(book, src)))
                     Case "series"
                         Dim c = ch, g = f
+                        seriesCount = If(ch Is lastChart, seriesCount + 1, 1)
+                        lastChart = ch
+                        Dim index = seriesCount
+                        ' A chart with a source has its series already; the record sets their type.
                         pending.Add(Sub()
-                                        Dim s = CType(c.SeriesCollection(), SeriesCollection).NewSeries()
-                                        s.Name = g(1) : s.ChartType = CType(CInt(g(2)), XlChartType) : s.AxisGroup = CType(CInt(g(3)), XlAxisGroup)
-                                        s.Values = ParseSource(book, g(4)) : s.XValues = ParseSource(book, g(5)) : s.BubbleSizes = ParseSource(book, g(6))
+                                        Dim s As Series
+                                        If c.Source Is Nothing Then
+                                            s = CType(c.SeriesCollection(), SeriesCollection).NewSeries()
+                                            s.Name = g(1)
+                                            s.Values = ParseSource(book, g(4)) : s.XValues = ParseSource(book, g(5)) : s.BubbleSizes = ParseSource(book, g(6))
+                                        Else
+                                            s = c.SeriesCollection(index)
+                                        End If
+                                        s.ChartType = CType(CInt(g(2)), XlChartType) : s.AxisGroup = CType(CInt(g(3)), XlAxisGroup)
                                     End Sub)
                     Case "point"
                         Dim c = ch, g = f

@@ -6,7 +6,22 @@ Friend Module Host
 
     ''' <summary>The example's start on a workbook file made of the given records (a new workbook when none).</summary>
     Function Start(Optional ByVal records As String() = Nothing, Optional ByVal version As String = "14.0") As ExcelWindow
+        ' A new Excel process starts with the add-in's Shared and module state at its defaults.
         ThisAddIn.menuacik = False
+        ThisAddIn.AOT = False
+        Ribbon1.brw1 = False
+        Ribbon1.brw2 = False
+        For Each field In GetType(ThisAddIn).Assembly.GetType("JalsaTia.Waterfall").GetFields(Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic)
+            Dim value = field.GetValue(Nothing)
+            If TypeOf value Is Array Then
+                Dim old = CType(value, Array)
+                field.SetValue(Nothing, Array.CreateInstance(old.GetType().GetElementType(), Enumerable.Range(0, old.Rank).Select(Function(d) old.GetLength(d)).ToArray()))
+            ElseIf field.FieldType.IsValueType Then
+                field.SetValue(Nothing, Activator.CreateInstance(field.FieldType))
+            Else
+                field.SetValue(Nothing, Nothing)
+            End If
+        Next
         Dim path As String = Nothing
         If records IsNot Nothing Then
             path = IO.Path.GetTempFileName()
