@@ -124,7 +124,7 @@ Public Class Ribbon1
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Button5.Click
-        If (Globals.ThisAddIn.Application.Version < 150) Then
+        If (Globals.ThisAddIn.Application.Version > 100 And Globals.ThisAddIn.Application.Version < 150) Or (Globals.ThisAddIn.Application.Version < 100 And Globals.ThisAddIn.Application.Version < 15) Then
             Dim myPivotTable As PivotTable
             Dim SourceRange As Microsoft.Office.Interop.Excel.Range
             Try
@@ -188,7 +188,7 @@ Public Class Ribbon1
 
 
     Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Button16.Click
-        If Globals.ThisAddIn.Application.Version < 150 Then
+        If (Globals.ThisAddIn.Application.Version > 100 And Globals.ThisAddIn.Application.Version < 150) Or (Globals.ThisAddIn.Application.Version < 100 And Globals.ThisAddIn.Application.Version < 15) Then
             If Not brw1 Then
                 ' The first click shows the pane and calls yenitab once. Later clicks only toggle
                 ' visibility.
