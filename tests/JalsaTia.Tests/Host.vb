@@ -47,15 +47,19 @@ Friend Module Host
     End Sub
 
     ''' <summary>Runs an action and closes each modal window it opens, returning their texts.</summary>
-    Function Modals(ByVal action As Action) As List(Of String)
+    Function Modals(ByVal action As Action, Optional ByVal answer As Action(Of Form) = Nothing) As List(Of String)
         Dim seen As New List(Of String)
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList()
                                        If f.Modal Then
                                            seen.Add(FormText(f))
-                                           f.DialogResult = DialogResult.OK
-                                           f.Close()
+                                           If answer IsNot Nothing Then
+                                               answer(f)
+                                           Else
+                                               f.DialogResult = DialogResult.OK
+                                               f.Close()
+                                           End If
                                        End If
                                    Next
                                End Sub

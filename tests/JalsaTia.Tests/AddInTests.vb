@@ -1,0 +1,112 @@
+Imports System.Windows.Forms
+Imports Microsoft.Win32
+
+Public Class AddInTests
+    Implements IDisposable
+
+    Private ReadOnly languageBefore As Object = Registry.GetValue("HKEY_CURRENT_USER\JalsaTia", "JalsaTiaValue2", Nothing)
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Using key = Registry.CurrentUser.CreateSubKey("JalsaTia")
+            If languageBefore Is Nothing Then key.DeleteValue("JalsaTiaValue2", False) Else key.SetValue("JalsaTiaValue2", languageBefore)
+        End Using
+    End Sub
+
+    Private Shared Function StoredLanguage() As String
+        Return CStr(Registry.GetValue("HKEY_CURRENT_USER\JalsaTia", "JalsaTiaValue2", Nothing))
+    End Function
+
+    <Fact>
+    Sub Start_AppliesTheStoredLanguage()
+        Registry.SetValue("HKEY_CURRENT_USER\JalsaTia", "JalsaTiaValue2", "fr")
+        Dim window = Host.Start()
+        Dim ribbon = Globals.Ribbons.Ribbon1
+        Assert.Equal("Graphiques", ribbon.Group1.Label)
+        Assert.Same(ribbon.Button1, window.FindButton(ribbon.Button1.Label))
+        Assert.NotEqual("Waterfall Chart", ribbon.Button1.Label)
+        window.Close()
+    End Sub
+
+    <Fact>
+    Sub Sets_SwitchesTheRibbonAndDialogsAtOnceAndStoresTheLanguage()
+        Registry.SetValue("HKEY_CURRENT_USER\JalsaTia", "JalsaTiaValue2", "en")
+        Dim window = Host.Start()
+        Dim ribbon = Globals.Ribbons.Ribbon1
+        ' Cancel changes nothing.
+        Host.Modals(Sub() Host.Click(ribbon.Button17), Sub(f) CType(f, DialogLang).Cancel_Button.PerformClick())
+        Assert.Equal("Charts", ribbon.Group1.Label)
+        ' The language already in use stores nothing.
+        Registry.SetValue("HKEY_CURRENT_USER\JalsaTia", "JalsaTiaValue2", "kept")
+        Host.Modals(Sub() Host.Click(ribbon.Button17), Sub(f) CType(f, DialogLang).OK_Button.PerformClick())
+        Assert.Equal("kept", StoredLanguage())
+        Dim seen = Host.Modals(Sub() Host.Click(ribbon.Button17), Sub(f)
+                                                                        Dim d = CType(f, DialogLang)
+                                                                        d.ComboBox1.SelectedIndex = 2
+                                                                        d.OK_Button.PerformClick()
+                                                                    End Sub)
+        Assert.Contains("Sets", seen.Single())
+        Assert.Equal("de", StoredLanguage())
+        Assert.Equal("Diagramme", ribbon.Group1.Label)
+        Assert.Same(ribbon.Button1, window.FindButton(ribbon.Button1.Label))
+        Assert.Equal(Global.JalsaTia.My.Resources.langde.dwf1, ribbon.d1.Text)
+        Assert.Equal(Global.JalsaTia.My.Resources.langde.sts1, ribbon.d6.Label1.Text)
+        Assert.Equal(Global.JalsaTia.My.Resources.langde.pxb1, ThisAddIn.f2.Button1.Text)
+        window.Close()
+    End Sub
+
+    <Fact>
+    Sub Tips_ShowsTheTipsModally()
+        Registry.SetValue("HKEY_CURRENT_USER\JalsaTia", "JalsaTiaValue2", "es")
+        Dim window = Host.Start()
+        Dim seen = Host.Modals(Sub() Host.Click(Globals.Ribbons.Ribbon1.Button3))
+        Dim tips = seen.Single()
+        For i = 1 To 7
+            Assert.Contains(Global.JalsaTia.My.Resources.langes.ResourceManager.GetString("h" & i), tips)
+        Next
+        window.Close()
+    End Sub
+
+    <Fact>
+    Sub Web_WithoutADefaultBrowser_SwallowsTheError()
+        ' Mono hands the address to xdg-open, which this machine lacks: the click must not fail.
+        Dim window = Host.Start()
+        Host.Click(Globals.Ribbons.Ribbon1.Button4)
+        window.Close()
+    End Sub
+
+    <Fact>
+    Sub PXB_ShowsTheBrowserOwnedByExcelAndManagesItsTabs()
+        Dim window = Host.Start()
+        Dim ribbon = Globals.Ribbons.Ribbon1
+        Dim browser = ThisAddIn.f2
+        Host.Click(ribbon.Button16)
+        Assert.True(browser.Visible)
+        Assert.Same(window, browser.Owner)
+        Assert.Equal(1, browser.TabControl1.TabCount)
+        Host.Click(ribbon.Button16)
+        Assert.False(browser.Visible)
+        Host.Click(ribbon.Button16)
+        Assert.True(browser.Visible)
+        Assert.Equal(1, browser.TabControl1.TabCount)
+        browser.Button1.PerformClick()
+        Assert.Equal(2, browser.TabControl1.TabCount)
+        Assert.IsType(Of WebBrowser)(browser.TabControl1.SelectedTab.Controls(0))
+        browser.Button2.PerformClick()
+        browser.Button2.PerformClick()
+        Assert.Equal(1, browser.TabControl1.TabCount)
+        browser.CheckBox1.Checked = True
+        Assert.True(browser.TopMost)
+        browser.CheckBox1.Checked = False
+        Assert.False(browser.TopMost)
+        browser.Hide()
+        window.Close()
+    End Sub
+
+    <Fact>
+    Sub Fix_RefreshesTheStripWithoutError()
+        Dim window = Host.Start()
+        Host.Click(Globals.Ribbons.Ribbon1.Button14)
+        Assert.NotNull(ThisAddIn.form1_1.WebBrowser1)
+        window.Close()
+    End Sub
+End Class
