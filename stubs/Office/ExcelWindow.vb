@@ -24,7 +24,7 @@ Namespace Microsoft.Office.Interop.Excel
             ClientSize = New Size(1240, 740)
             ' Below the add-in's FX strip, which sits at the top of the screen.
             StartPosition = FormStartPosition.Manual
-            Location = New Point(0, 140)
+            Location = New Drawing.Point(0, 140)
             Dim saveButton As New ToolStripButton("Save")
             AddHandler saveButton.Click, Sub() SaveWorkbook()
             tools.Items.Add(saveButton)
