@@ -124,7 +124,7 @@ Namespace Microsoft.Office.Interop.Excel
                 ws.Conditions.Add(fc.CopyTo(ws))
             Next
             For Each pt In PivotList
-                ws.PivotList.Add(New PivotTable(ws, pt.Name, pt.Area.R1, pt.Area.C1, pt.Area.R2, pt.Area.C2))
+                ws.PivotList.Add(New PivotTable(ws, pt.Name, pt.Area.R1, pt.Area.C1, pt.Area.R2, pt.Area.C2) With {.RowLayout = pt.RowLayout, .InGridDropZones = pt.InGridDropZones})
             Next
             ws.Activate()
         End Sub
