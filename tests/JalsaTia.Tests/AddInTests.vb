@@ -2,15 +2,7 @@ Imports System.Windows.Forms
 Imports Microsoft.Win32
 
 Public Class AddInTests
-    Implements IDisposable
-
-    Private ReadOnly languageBefore As Object = Registry.GetValue("HKEY_CURRENT_USER\JalsaTia", "JalsaTiaValue2", Nothing)
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Using key = Registry.CurrentUser.CreateSubKey("JalsaTia")
-            If languageBefore Is Nothing Then key.DeleteValue("JalsaTiaValue2", False) Else key.SetValue("JalsaTiaValue2", languageBefore)
-        End Using
-    End Sub
+    Inherits HostTest
 
     Private Shared Function StoredLanguage() As String
         Return CStr(Registry.GetValue("HKEY_CURRENT_USER\JalsaTia", "JalsaTiaValue2", Nothing))
@@ -18,8 +10,7 @@ Public Class AddInTests
 
     <Fact>
     Sub Start_AppliesTheStoredLanguage()
-        Registry.SetValue("HKEY_CURRENT_USER\JalsaTia", "JalsaTiaValue2", "fr")
-        Dim window = Host.Start()
+        Dim window = Host.Start(language:="fr")
         Dim ribbon = Globals.Ribbons.Ribbon1
         Assert.Equal("Graphiques", ribbon.Group1.Label)
         Assert.Same(ribbon.Button1, window.FindButton(ribbon.Button1.Label))
@@ -29,7 +20,6 @@ Public Class AddInTests
 
     <Fact>
     Sub Sets_SwitchesTheRibbonAndDialogsAtOnceAndStoresTheLanguage()
-        Registry.SetValue("HKEY_CURRENT_USER\JalsaTia", "JalsaTiaValue2", "en")
         Dim window = Host.Start()
         Dim ribbon = Globals.Ribbons.Ribbon1
         ' Cancel changes nothing.
@@ -56,8 +46,7 @@ Public Class AddInTests
 
     <Fact>
     Sub Tips_ShowsTheTipsModally()
-        Registry.SetValue("HKEY_CURRENT_USER\JalsaTia", "JalsaTiaValue2", "es")
-        Dim window = Host.Start()
+        Dim window = Host.Start(language:="es")
         Dim seen = Host.Modals(Sub() Host.Click(Globals.Ribbons.Ribbon1.Button3))
         Dim tips = seen.Single()
         For i = 1 To 7

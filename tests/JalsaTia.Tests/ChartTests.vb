@@ -2,6 +2,7 @@ Imports Microsoft.Office.Interop.Excel
 Imports Microsoft.Office.Core
 
 Public Class ChartTests
+    Inherits HostTest
 
     ''' <summary>Selects a range, clicks a chart button and OK in the form it opens; returns the messages.</summary>
     Private Shared Function Run(ByVal button As Microsoft.Office.Tools.Ribbon.RibbonButton, ByVal dialog As System.Windows.Forms.Form, ByVal address As String, Optional ByVal before As Action = Nothing) As List(Of String)

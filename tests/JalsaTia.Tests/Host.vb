@@ -5,7 +5,8 @@ Imports Microsoft.Office.Interop.Excel
 Friend Module Host
 
     ''' <summary>The example's start on a workbook file made of the given records (a new workbook when none).</summary>
-    Function Start(Optional ByVal records As String() = Nothing, Optional ByVal version As String = "14.0") As ExcelWindow
+    Function Start(Optional ByVal records As String() = Nothing, Optional ByVal version As String = "14.0", Optional ByVal language As String = "en") As ExcelWindow
+        Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\JalsaTia", "JalsaTiaValue2", language)
         ' A new Excel process starts with the add-in's Shared and module state at its defaults.
         ThisAddIn.menuacik = False
         ThisAddIn.AOT = False
@@ -84,3 +85,16 @@ Friend Module Host
         Return String.Join("|", texts.Where(Function(t) Not String.IsNullOrEmpty(t)))
     End Function
 End Module
+
+''' <summary>Puts the user's stored language back after each test.</summary>
+Public MustInherit Class HostTest
+    Implements IDisposable
+
+    Private ReadOnly languageBefore As Object = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\JalsaTia", "JalsaTiaValue2", Nothing)
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Using key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("JalsaTia")
+            If languageBefore Is Nothing Then key.DeleteValue("JalsaTiaValue2", False) Else key.SetValue("JalsaTiaValue2", languageBefore)
+        End Using
+    End Sub
+End Class

@@ -1,6 +1,7 @@
 Imports Microsoft.Office.Interop.Excel
 
 Public Class StartTests
+    Inherits HostTest
 
     <Fact>
     Sub Start_ShowsTheJalsaTiaTabWithItsGroupsAndButtons()

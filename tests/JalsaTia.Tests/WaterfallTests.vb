@@ -2,6 +2,7 @@ Imports Microsoft.Office.Interop.Excel
 Imports Microsoft.Office.Core
 
 Public Class WaterfallTests
+    Inherits HostTest
 
     Private Shared ReadOnly TwoColumns As String() = {
         "sheet|Data|-1", "cell|A1|s|Item", "cell|B1|s|Value", "cell|A2|s|Start", "cell|B2|n|100",

@@ -1,6 +1,7 @@
 Imports Microsoft.Office.Interop.Excel
 
 Public Class XtrasTests
+    Inherits HostTest
 
     Private Shared ReadOnly Numbers As String() = {"sheet|Figures|-1", "cell|A1|n|1234567.891", "cell|A2|n|-5", "cell|A3|n|0", "cell|B1|s|Head", "cell|C1|s|Text",
         "pivot|Pivot1|E1:G6", "active|Figures"}
