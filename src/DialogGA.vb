@@ -1,35 +1,10 @@
-Imports System.Windows.Forms
 Public Class DialogGA
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        Dim alan As Microsoft.Office.Interop.Excel.Range = Globals.ThisAddIn.Application.Selection
-        Dim kip As String = If(RadioButton1.Checked, "gantt1", "gantt2")
-        If Ek1.check1(alan, kip) Then
-            Dim kum As New Kumsaati
-            kum.Show()
-            kum.Refresh()
-            Gantt.ciz(alan, kip)
-            kum.Close()
-        Else
-            MsgBox("Non-numeric value for numeric field in Table", , "Data Table Error")
-        End If
-        kapat()
+        ciz(If(RadioButton1.Checked, "gantt1", "gantt2"), Sub(alan) Gantt.ciz(alan, If(RadioButton1.Checked, "gantt1", "gantt2")))
     End Sub
 
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
         kapat()
-    End Sub
-
-    Private Sub DialogGA_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        If e.CloseReason = CloseReason.UserClosing Then
-            e.Cancel = True
-            kapat()
-        End If
-    End Sub
-
-    Private Sub kapat()
-        Me.Visible = False
-        ThisAddIn.menuacik = False
-        Globals.Ribbons.Ribbon1.dlg2 = False
     End Sub
 End Class

@@ -14,11 +14,7 @@ Public Class DialogWF
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         lab = CheckBox1.Checked
         ys1 = CheckBox2.Checked
-        Dim kum As New Kumsaati
-        kum.Show()
-        kum.Refresh()
-        Waterfall.kontrol()
-        kum.Close()
+        kumsaatiyle(AddressOf Waterfall.kontrol)
         kapat()
     End Sub
 
@@ -36,19 +32,5 @@ Public Class DialogWF
             renkwf2 = Button2.BackColor
             renkwf3 = Button3.BackColor
         End If
-    End Sub
-
-    ''' <summary>Closing with the window's X only hides the form, so the ribbon can show it again.</summary>
-    Private Sub DialogWF_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        If e.CloseReason = CloseReason.UserClosing Then
-            e.Cancel = True
-            kapat()
-        End If
-    End Sub
-
-    Private Sub kapat()
-        Me.Visible = False
-        ThisAddIn.menuacik = False
-        Globals.Ribbons.Ribbon1.dlg1 = False
     End Sub
 End Class
