@@ -28,7 +28,9 @@ Friend Module Host
             path = IO.Path.GetTempFileName()
             IO.File.WriteAllLines(path, records.Select(Function(r) r.Replace("|", vbTab)))
         End If
-        Return ExcelHost.Program.Start(path, version)
+        Dim window = ExcelHost.Program.Start(path, version)
+        If path IsNot Nothing Then IO.File.Delete(path)
+        Return window
     End Function
 
     ReadOnly Property App As Microsoft.Office.Interop.Excel.Application

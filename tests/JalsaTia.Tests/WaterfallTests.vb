@@ -148,6 +148,7 @@ Public Class WaterfallTests
         Host.App.ActiveWorkbook.SaveAs(path)
         window.Close()
         window = ExcelHost.Program.Start(path)
+        IO.File.Delete(path)
         Host.App.Worksheets("Data").Activate()
         Host.Sheet.Range("C3").Value = -30
         Dim ch = Host.Sheet.ChartObjects(1).Chart
