@@ -19,11 +19,11 @@ Public Class GrafikDialog
     End Sub
 
     ''' <summary>Shows the hourglass while a chart is built.</summary>
-    Protected Shared Sub kumsaatiyle(ByVal is1 As Action)
+    Protected Shared Sub kumsaatiyle(ByVal yap As Action)
         Dim kum As New Kumsaati
         kum.Show()
         kum.Refresh()
-        is1()
+        yap()
         kum.Close()
     End Sub
 

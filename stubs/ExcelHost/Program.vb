@@ -1,6 +1,6 @@
 ' The short example that does Excel's part: it starts the stand-in Excel, loads the add-in as the
-' VSTO runtime would, opens the workbook file named on the command line (a new workbook when none)
-' and runs Excel's window.
+' VSTO runtime would (and unloads it when the window closes), opens the workbook file named on the
+' command line (a new workbook when none) and runs Excel's window.
 Imports System.Windows.Forms
 Imports Microsoft.Office.Interop.Excel
 
@@ -10,7 +10,8 @@ Public Module Program
     Public Function Start(ByVal workbookPath As String, Optional ByVal version As String = "14.0") As ExcelWindow
         Dim app As New Microsoft.Office.Interop.Excel.Application With {.Version = version}
         Dim window As New ExcelWindow(app)
-        Microsoft.Office.Tools.AddInRuntime.Load(GetType(JalsaTia.ThisAddIn), app)
+        Dim addIn = Microsoft.Office.Tools.AddInRuntime.Load(GetType(JalsaTia.ThisAddIn), app)
+        AddHandler window.FormClosed, Sub() Microsoft.Office.Tools.AddInRuntime.Unload(addIn)
         If Not String.IsNullOrEmpty(workbookPath) Then app.OpenWorkbook(workbookPath)
         window.RefreshView()
         Return window

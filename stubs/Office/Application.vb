@@ -106,12 +106,6 @@ Namespace Microsoft.Office.Interop.Excel
             Me.App = app
         End Sub
 
-        Public ReadOnly Property Application As Application
-            Get
-                Return App
-            End Get
-        End Property
-
         Public ReadOnly Property Name As String
             Get
                 Return If(FullName = "", "Book1", IO.Path.GetFileName(FullName))

@@ -4,7 +4,6 @@ Imports Microsoft.Office.Core
 Namespace Microsoft.Office.Interop.Excel
 
     Public Class ChartObjects
-        Implements IEnumerable
         Private ReadOnly ws As Worksheet
 
         Friend Sub New(ByVal ws As Worksheet)
@@ -27,10 +26,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Return ws.ChartList(CInt(Index) - 1)
             End Get
         End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return ws.ChartList.GetEnumerator()
-        End Function
     End Class
 
     Public Class ChartObject
@@ -48,11 +43,6 @@ Namespace Microsoft.Office.Interop.Excel
             Sheet.Book.App.SelectObject(Chart.ChartArea, Chart)
             Return True
         End Function
-
-        Public Sub Delete()
-            Sheet.ChartList.Remove(Me)
-            Sheet.Book.App.OnChanged()
-        End Sub
     End Class
 
     Public Class Shapes
@@ -74,12 +64,6 @@ Namespace Microsoft.Office.Interop.Excel
             ws.Book.App.OnChanged()
             Return New Shape(co)
         End Function
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return ws.ChartList.Count
-            End Get
-        End Property
     End Class
 
     ''' <summary>A shape: a chart object on a sheet, or a text label inside a chart.</summary>
@@ -102,21 +86,6 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub New(ByVal owner As Chart)
             Me.Owner = owner
         End Sub
-
-        Public ReadOnly Property Chart As Chart
-            Get
-                Return ChartObj?.Chart
-            End Get
-        End Property
-
-        Public Property Name As String
-            Get
-                Return If(ChartObj Is Nothing, "Label", ChartObj.Name)
-            End Get
-            Set(ByVal value As String)
-                If ChartObj IsNot Nothing Then ChartObj.Name = value
-            End Set
-        End Property
 
         ''' <summary>A chart object becomes the active chart; a label becomes the selection.</summary>
         Public Function [Select](Optional ByVal Replace As Object = Nothing) As Object
@@ -147,12 +116,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Function Item(ByVal Index As Object) As Shape
             Return chart.Labels(CInt(Index) - 1)
         End Function
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return chart.Labels.Count
-            End Get
-        End Property
     End Class
 
     Public Class Chart
@@ -251,12 +214,6 @@ Namespace Microsoft.Office.Interop.Excel
             Return groups(0)
         End Function
 
-        Public Sub ApplyDataLabels()
-            For Each s In SeriesList
-                s.ApplyDataLabels()
-            Next
-        End Sub
-
         ''' <summary>Moves the chart to a new chart sheet (kept as the same chart object).</summary>
         Public Function Location(ByVal Where As XlChartLocation, Optional ByVal Name As Object = Nothing) As Chart
             If Where = XlChartLocation.xlLocationAsNewSheet AndAlso ChartObj IsNot Nothing Then
@@ -276,12 +233,6 @@ Namespace Microsoft.Office.Interop.Excel
             If ChartObj Is Nothing Then Book.Active = Me Else ChartObj.Select()
             Book.App.OnChanged()
         End Sub
-
-        Public ReadOnly Property Visible As XlSheetVisibility
-            Get
-                Return XlSheetVisibility.xlSheetVisible
-            End Get
-        End Property
 
         ''' <summary>All plotted values, to notice a change after a recalculation.</summary>
         Friend Function Signature() As String
@@ -324,7 +275,6 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class ChartGroup
         Public Property GapWidth As Integer = 150
         Public Property Overlap As Integer
-        Public Property DoughnutHoleSize As Integer = 50
     End Class
 
     Public Class Axis
@@ -521,15 +471,6 @@ Namespace Microsoft.Office.Interop.Excel
                 CType(Points(i), Point).ApplyDataLabels()
             Next
         End Sub
-
-        Public Property HasDataLabels As Boolean
-            Get
-                Return pointList.Any(Function(p) p.HasDataLabel)
-            End Get
-            Set(ByVal value As Boolean)
-                If value Then ApplyDataLabels() Else pointList.ForEach(Sub(p) p.HasDataLabel = False)
-            End Set
-        End Property
     End Class
 
     Public Class Point
@@ -640,7 +581,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public Property Text As String
+        Public ReadOnly Property Text As String
             Get
                 Dim book = point.Series.Chart.Book
                 If _formula IsNot Nothing Then
@@ -655,20 +596,6 @@ Namespace Microsoft.Office.Interop.Excel
                 If ShowCategoryName Then parts.Add(point.Series.Category(point.Index))
                 If ShowValue Then parts.Add(NumberFormats.Format(point.Value, point.Series.DataLabels.NumberFormat))
                 Return String.Join(CStr(If(Separator, ", ")), parts)
-            End Get
-            Set(ByVal value As String)
-                _formula = Nothing
-                _showCat = False
-                _showValue = False
-                _fixedText = value
-            End Set
-        End Property
-        Private _fixedText As String
-
-        Friend ReadOnly Property ShownText As String
-            Get
-                If _fixedText IsNot Nothing AndAlso _formula Is Nothing Then Return _fixedText
-                Return Text
             End Get
         End Property
 

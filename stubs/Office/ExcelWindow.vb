@@ -183,7 +183,7 @@ Namespace Microsoft.Office.Interop.Excel
                     For i = 1 To values.Count
                         Dim p = CType(s.Points(i), Point)
                         Dim fill = If(CInt(p.Fill.Visible) = 0, "no fill", "fill " & ColourName(p.Format.Fill.ForeColor.RGB))
-                        Dim label = If(p.HasDataLabel, "  label """ & p.DataLabel.ShownText.Replace(vbLf, " / ") & """", "")
+                        Dim label = If(p.HasDataLabel, "  label """ & p.DataLabel.Text.Replace(vbLf, " / ") & """", "")
                         sn.Nodes.Add(s.Category(i) & ": " & Calculator.FormulaText(values(i - 1)) & "  " & fill & label)
                     Next
                 Next

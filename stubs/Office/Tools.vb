@@ -66,7 +66,6 @@ Namespace Microsoft.Office.Tools.Ribbon
 
     Public Class RibbonControlId
         Public Property ControlIdType As RibbonControlIdType
-        Public Property OfficeId As String
     End Class
 
     Public Class RibbonFactory
@@ -122,8 +121,6 @@ Namespace Microsoft.Office.Tools.Ribbon
 
     Public MustInherit Class RibbonControl
         Inherits RibbonComponent
-        Public Property Enabled As Boolean = True
-        Public Property Visible As Boolean = True
     End Class
 
     Public Class RibbonTab

@@ -111,7 +111,7 @@ Namespace Microsoft.Office.Interop.Excel
                 add({"series", s.NameSource, CInt(s.ChartType), CInt(s.AxisGroup), SourceText(s.ValuesSource), SourceText(s.XValuesSource), SourceText(s.BubbleSource)})
                 For Each p In s.FormattedPoints
                     Dim l = p.DataLabel
-                    add({"point", n, p.Index, CInt(p.Fill.Visible), p.Format.Fill.ForeColor.RGB, CInt(p.Format.Line.Visible), p.Format.Line.ForeColor.RGB, p.HasDataLabel, If(l.FormulaSource, ""), l.ShowValue, l.ShowCategoryName, l.ShownText})
+                    add({"point", n, p.Index, CInt(p.Fill.Visible), p.Format.Fill.ForeColor.RGB, CInt(p.Format.Line.Visible), p.Format.Line.ForeColor.RGB, p.HasDataLabel, If(l.FormulaSource, ""), l.ShowValue, l.ShowCategoryName, l.Text})
                 Next
             Next
         End Sub

@@ -163,7 +163,6 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class Range
-        Implements IEnumerable
         Friend ReadOnly Sheet As Worksheet
         Friend ReadOnly R1 As Integer, C1 As Integer, R2 As Integer, C2 As Integer
         Private ReadOnly countMode As Integer
@@ -240,12 +239,6 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
 
         Public ReadOnly Property Worksheet As Worksheet
-            Get
-                Return Sheet
-            End Get
-        End Property
-
-        Public ReadOnly Property Parent As Worksheet
             Get
                 Return Sheet
             End Get
@@ -457,10 +450,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Throw New System.Runtime.InteropServices.COMException("Unable to get the PivotTable property of the Range class")
             End Get
         End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return CellPositions().Select(Function(p) New Range(Sheet, p.Y, p.X, p.Y, p.X)).GetEnumerator()
-        End Function
     End Class
 
     Public Class Interior
@@ -491,7 +480,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property Name As Object = "Calibri"
         Public Property Size As Object = 11
         Public Property FontStyle As Object = "Regular"
-        Public Property Bold As Object = False
 
         Friend Sub New(ByVal getter As Func(Of Integer), ByVal setter As Action(Of Integer))
             Me.getter = getter : Me.setter = setter
@@ -562,10 +550,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public Sub Delete()
-            rng.Sheet.Conditions.RemoveAll(Function(f) f.AppliesTo.Intersects(rng))
-        End Sub
-
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return List().GetEnumerator()
         End Function
@@ -633,12 +617,6 @@ Namespace Microsoft.Office.Interop.Excel
             Me.Name = name
             Area = New Range(sheet, r1, c1, r2, c2)
         End Sub
-
-        Public ReadOnly Property TableRange1 As Range
-            Get
-                Return Area
-            End Get
-        End Property
 
         Public Sub RowAxisLayout(ByVal RowLayout As XlLayoutRowType)
             Me.RowLayout = RowLayout
