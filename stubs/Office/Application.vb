@@ -154,12 +154,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' changed, but only while EnableEvents is True.
         ''' </summary>
         Friend Sub Recalculate()
-            Dim calc As New Calculator(Me)
-            For Each ws In WorksheetList
-                For Each kv In ws.CellMap.ToList()
-                    If kv.Value.Formula IsNot Nothing Then kv.Value.Value = calc.CellValue(ws, kv.Value)
-                Next
-            Next
+            CalculateFormulas()
             Dim changed As New List(Of Chart)
             For Each ch In AllCharts()
                 Dim sig = ch.Signature()
@@ -172,6 +167,16 @@ Namespace Microsoft.Office.Interop.Excel
                 ch.OnCalculate()
             Next
             App.OnChanged()
+        End Sub
+
+        ''' <summary>Recomputes every formula cell's value.</summary>
+        Friend Sub CalculateFormulas()
+            Dim calc As New Calculator(Me)
+            For Each ws In WorksheetList
+                For Each kv In ws.CellMap.ToList()
+                    If kv.Value.Formula IsNot Nothing Then kv.Value.Value = calc.CellValue(ws, kv.Value)
+                Next
+            Next
         End Sub
 
         Friend Function AllCharts() As List(Of Chart)

@@ -212,12 +212,7 @@ Namespace Microsoft.Office.Interop.Excel
             Next
             If book.Sheets.Count = 0 Then book.AddSheet("Sheet1", 0)
             book.Active = If(book.FindSheet(active), book.Sheets(0))
-            Dim calc As New Calculator(book)
-            For Each w In book.WorksheetList
-                For Each c In w.CellMap.Values
-                    If c.Formula IsNot Nothing Then c.Value = calc.CellValue(w, c)
-                Next
-            Next
+            book.CalculateFormulas()
             For Each a In pending
                 a()
             Next
