@@ -9,11 +9,11 @@ Public Class DialogQG
     Public qgt() As String = {"", "", ""}
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        ciz("qg", AddressOf tabloyaz)
+        ciz("qg")
     End Sub
 
     ''' <summary>Writes the effects table beside the selection, selects it and charts it as a waterfall.</summary>
-    Private Sub tabloyaz(ByVal alan As Range)
+    Protected Overrides Sub yap(ByVal alan As Range, ByVal kip As String)
         Dim e1, e2, hacim, fiyat, capraz As Double
         For i = 2 To alan.Rows.Count
             Dim q1 As Double = alan(i, 2).value, p1 As Double = alan(i, 3).value

@@ -1,4 +1,5 @@
 Imports System.Windows.Forms
+Imports Microsoft.Office.Interop.Excel
 ''' <summary>
 ''' Waterfall options. The colours and the two check boxes are Shared because the waterfall code
 ''' reads them from the class, not from this instance.
@@ -14,8 +15,12 @@ Public Class DialogWF
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         lab = CheckBox1.Checked
         ys1 = CheckBox2.Checked
-        kumsaatiyle(AddressOf Waterfall.kontrol)
+        kumsaatiyle(Globals.ThisAddIn.Application.Selection, "")
         kapat()
+    End Sub
+
+    Protected Overrides Sub yap(ByVal alan As Range, ByVal kip As String)
+        Waterfall.kontrol()
     End Sub
 
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click

@@ -6,25 +6,34 @@ Imports Microsoft.Office.Interop.Excel
 Module DoubleDonut
 
     Sub ciz(ByVal alan As Range)
-        Dim anaBirim As New List(Of String)
-        Dim toplam As New List(Of Double)
-        Dim altBirim As New List(Of Object)
-        Dim altDeger As New List(Of Double)
+        Dim n As Integer = alan.Rows.Count
+        Dim anabirim(n - 1) As String
+        Dim toplam(n - 1) As Double
+        Dim sayi As Integer = 0
         ' Main units in order of first appearance.
-        For i = 1 To alan.Rows.Count
-            Dim ana As String = CStr(alan(i, 1).value)
-            If Not anaBirim.Contains(ana) Then
-                anaBirim.Add(ana)
-                toplam.Add(0)
+        For i = 1 To n
+            Dim k As Integer = 0
+            Do While k < sayi And anabirim(k) <> CStr(alan(i, 1).value)
+                k = k + 1
+            Loop
+            If k = sayi Then
+                anabirim(k) = CStr(alan(i, 1).value)
+                sayi = sayi + 1
             End If
-            toplam(anaBirim.IndexOf(ana)) = toplam(anaBirim.IndexOf(ana)) + alan(i, 3).value
+            toplam(k) = toplam(k) + alan(i, 3).value
         Next
+        ReDim Preserve anabirim(sayi - 1)
+        ReDim Preserve toplam(sayi - 1)
         ' Sub units grouped under their main unit, in the same order.
-        For Each ana In anaBirim
-            For i = 1 To alan.Rows.Count
-                If CStr(alan(i, 1).value) = ana Then
-                    altBirim.Add(alan(i, 2).value)
-                    altDeger.Add(alan(i, 3).value)
+        Dim altbirim(n - 1) As Object
+        Dim altdeger(n - 1) As Double
+        Dim m As Integer = 0
+        For k = 0 To sayi - 1
+            For i = 1 To n
+                If CStr(alan(i, 1).value) = anabirim(k) Then
+                    altbirim(m) = alan(i, 2).value
+                    altdeger(m) = alan(i, 3).value
+                    m = m + 1
                 End If
             Next
         Next
@@ -32,11 +41,11 @@ Module DoubleDonut
         Dim grafik As Chart = Globals.ThisAddIn.Application.ActiveChart
         grafik.ChartType = XlChartType.xlDoughnut
         Dim ic = grafik.SeriesCollection.NewSeries
-        ic.Values = toplam.ToArray
-        ic.XValues = anaBirim.ToArray
+        ic.Values = toplam
+        ic.XValues = anabirim
         Dim dis = grafik.SeriesCollection.NewSeries
-        dis.Values = altDeger.ToArray
-        dis.XValues = altBirim.ToArray
+        dis.Values = altdeger
+        dis.XValues = altbirim
         For Each seri As Series In grafik.SeriesCollection
             seri.ApplyDataLabels()
             seri.DataLabels.ShowCategoryName = True

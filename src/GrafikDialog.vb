@@ -8,23 +8,27 @@ Public Class GrafikDialog
     Inherits Form
 
     ''' <summary>Checks the selection in a check1 mode, then builds the chart from it or shows the data-table message.</summary>
-    Protected Sub ciz(ByVal kip As String, ByVal yap As Action(Of Range))
+    Protected Sub ciz(ByVal kip As String)
         Dim alan As Range = Globals.ThisAddIn.Application.Selection
         If Ek1.check1(alan, kip) Then
-            kumsaatiyle(Sub() yap(alan))
+            kumsaatiyle(alan, kip)
         Else
             MsgBox("Non-numeric value for numeric field in Table", , "Data Table Error")
         End If
         kapat()
     End Sub
 
-    ''' <summary>Shows the hourglass while a chart is built.</summary>
-    Protected Shared Sub kumsaatiyle(ByVal yap As Action)
+    ''' <summary>Shows the hourglass while the chart is built.</summary>
+    Protected Sub kumsaatiyle(ByVal alan As Range, ByVal kip As String)
         Dim kum As New Kumsaati
         kum.Show()
         kum.Refresh()
-        yap()
+        yap(alan, kip)
         kum.Close()
+    End Sub
+
+    ''' <summary>Builds the chart from the selection; each dialog writes its own.</summary>
+    Protected Overridable Sub yap(ByVal alan As Range, ByVal kip As String)
     End Sub
 
     Protected Sub kapat()

@@ -6,21 +6,34 @@ Imports Microsoft.Office.Interop.Excel
 Module Mirror
 
     Sub ciz(ByVal alan As Range)
-        Dim satir As New List(Of Integer)
-        For i = 2 To alan.Rows.Count
-            satir.Add(i)
+        Dim n As Integer = alan.Rows.Count
+        Dim toplam(n) As Double
+        For i = 2 To n
+            toplam(i) = CDbl(alan(i, 2).value) + CDbl(alan(i, 3).value)
         Next
-        Dim sirali = satir.OrderBy(Function(i) CDbl(alan(i, 2).value) + CDbl(alan(i, 3).value)).ToList
+        ' Each row goes after the rows with a smaller sum and the earlier rows with the same sum.
+        Dim adlar(n - 2) As Object
+        Dim degera(n - 2) As Double
+        Dim degerb(n - 2) As Double
+        For i = 2 To n
+            Dim yer As Integer = 0
+            For j = 2 To n
+                If toplam(j) < toplam(i) Or (toplam(j) = toplam(i) And j < i) Then yer = yer + 1
+            Next
+            adlar(yer) = alan(i, 1).value
+            degera(yer) = -CDbl(alan(i, 2).value)
+            degerb(yer) = CDbl(alan(i, 3).value)
+        Next
         Globals.ThisAddIn.Application.ActiveSheet.Shapes.AddChart.Select()
         Dim grafik As Chart = Globals.ThisAddIn.Application.ActiveChart
         grafik.ChartType = XlChartType.xlBarClustered
         Dim sol = grafik.SeriesCollection.NewSeries
         sol.Name = alan(1, 2).value
-        sol.Values = sirali.Select(Function(i) -CDbl(alan(i, 2).value)).ToArray
-        sol.XValues = sirali.Select(Function(i) alan(i, 1).value).ToArray
+        sol.Values = degera
+        sol.XValues = adlar
         Dim sag = grafik.SeriesCollection.NewSeries
         sag.Name = alan(1, 3).value
-        sag.Values = sirali.Select(Function(i) CDbl(alan(i, 3).value)).ToArray
+        sag.Values = degerb
         sag.XValues = sol.XValues
         ' The same row of both series shares one line.
         grafik.ChartGroups(1).Overlap = 100
