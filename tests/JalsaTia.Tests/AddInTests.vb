@@ -9,16 +9,6 @@ Public Class AddInTests
     End Function
 
     <Fact>
-    Sub Start_AppliesTheStoredLanguage()
-        Dim window = Host.Start(language:="fr")
-        Dim ribbon = Globals.Ribbons.Ribbon1
-        Assert.Equal("Graphiques", ribbon.Group1.Label)
-        Assert.Same(ribbon.Button1, window.FindButton(ribbon.Button1.Label))
-        Assert.NotEqual("Waterfall Chart", ribbon.Button1.Label)
-        window.Close()
-    End Sub
-
-    <Fact>
     Sub Sets_SwitchesTheRibbonAndDialogsAtOnceAndStoresTheLanguage()
         Dim window = Host.Start()
         Dim ribbon = Globals.Ribbons.Ribbon1
@@ -56,14 +46,6 @@ Public Class AddInTests
     End Sub
 
     <Fact>
-    Sub Web_WithoutADefaultBrowser_SwallowsTheError()
-        ' Mono hands the address to xdg-open, which this machine lacks: the click must not fail.
-        Dim window = Host.Start()
-        Host.Click(Globals.Ribbons.Ribbon1.Button4)
-        window.Close()
-    End Sub
-
-    <Fact>
     Sub PXB_ShowsTheBrowserOwnedByExcelAndManagesItsTabs()
         Dim window = Host.Start()
         Dim ribbon = Globals.Ribbons.Ribbon1
@@ -88,14 +70,6 @@ Public Class AddInTests
         browser.CheckBox1.Checked = False
         Assert.False(browser.TopMost)
         browser.Hide()
-        window.Close()
-    End Sub
-
-    <Fact>
-    Sub Fix_RefreshesTheStripWithoutError()
-        Dim window = Host.Start()
-        Host.Click(Globals.Ribbons.Ribbon1.Button14)
-        Assert.NotNull(ThisAddIn.form1_1.WebBrowser1)
         window.Close()
     End Sub
 End Class

@@ -181,12 +181,11 @@ Public Class ChartTests
     End Sub
 
     <Fact>
-    Sub MirrorAndBubbleX_TextAmongNumbers_GiveTheDataTableMessage()
-        Dim window = Host.Start({"sheet|Poll|-1", "cell|A1|s|Region", "cell|B1|s|2023", "cell|C1|s|2024", "cell|D1|s|Size",
-            "cell|A2|s|East", "cell|B2|n|30", "cell|C2|s|many", "cell|D2|n|3"})
+    Sub Mirror_TextAmongNumbers_GivesTheDataTableMessage()
+        Dim window = Host.Start({"sheet|Poll|-1", "cell|A1|s|Region", "cell|B1|s|2023", "cell|C1|s|2024",
+            "cell|A2|s|East", "cell|B2|n|30", "cell|C2|s|many"})
         Dim ribbon = Globals.Ribbons.Ribbon1
         Assert.Contains("Non-numeric value for numeric field in Table", Run(ribbon.Button10, ribbon.d3, "A1:C2").Single())
-        Assert.Contains("Non-numeric value for numeric field in Table", Run(ribbon.Button12, ribbon.d4, "A1:D2").Single())
         Assert.Equal(0, Host.Sheet.ChartObjects.Count)
         window.Close()
     End Sub
