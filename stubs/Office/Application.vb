@@ -9,7 +9,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property Hwnd As Integer
         Public ReadOnly Property Ribbons As New List(Of Object)
         Public Property ActiveWorkbook As Workbook
-        Friend CopiedRange As Range
         Private _selection As Object
         Private _activeChart As Chart
 
@@ -58,10 +57,9 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public Function Range(ByVal Cell1 As Object, Optional ByVal Cell2 As Object = Nothing) As Range
-            If TypeOf Cell1 Is String Then Return CType(ActiveSheet, Worksheet).Range(Cell1, Cell2)
+        Public Function Range(ByVal Cell1 As Object, ByVal Cell2 As Object) As Range
             Dim a As Range = Cell1
-            Dim b As Range = If(Cell2, Cell1)
+            Dim b As Range = Cell2
             Return New Range(a.Sheet, Math.Min(a.R1, b.R1), Math.Min(a.C1, b.C1), Math.Max(a.R2, b.R2), Math.Max(a.C2, b.C2))
         End Function
 
@@ -222,7 +220,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
 
         ''' <summary>A new worksheet before the active sheet; it becomes the active sheet.</summary>
-        Public Function Add(Optional ByVal Before As Object = Nothing, Optional ByVal After As Object = Nothing) As Object
+        Public Function Add() As Object
             Dim index = Math.Max(0, wb.Sheets.IndexOf(wb.Active))
             Dim ws = wb.AddSheet(wb.UniqueName("Sheet"), index)
             ws.Activate()

@@ -18,11 +18,6 @@ Namespace Microsoft.Office.Interop.Excel
 
         Default Public ReadOnly Property Item(ByVal Index As Object) As ChartObject
             Get
-                If TypeOf Index Is String Then
-                    Dim co = ws.ChartList.FirstOrDefault(Function(o) String.Equals(o.Name, Index, StringComparison.OrdinalIgnoreCase))
-                    If co Is Nothing Then Throw New System.Runtime.InteropServices.COMException("Unable to get the ChartObjects property")
-                    Return co
-                End If
                 Return ws.ChartList(CInt(Index) - 1)
             End Get
         End Property
@@ -39,7 +34,7 @@ Namespace Microsoft.Office.Interop.Excel
             Chart = New Chart(ws.Book, Me)
         End Sub
 
-        Public Function [Select](Optional ByVal Replace As Object = Nothing) As Object
+        Public Function [Select]() As Object
             Sheet.Book.App.SelectObject(Chart.ChartArea, Chart)
             Return True
         End Function
@@ -53,13 +48,12 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         ''' <summary>A new chart object on the sheet.</summary>
-        Public Function AddChart(Optional ByVal XlChartType As Object = Nothing, Optional ByVal Left As Object = Nothing, Optional ByVal Top As Object = Nothing, Optional ByVal Width As Object = Nothing, Optional ByVal Height As Object = Nothing) As Shape
+        Public Function AddChart() As Shape
             Dim n = ws.ChartList.Count + 1
             Do While ws.ChartList.Any(Function(o) o.Name = "Chart " & n)
                 n += 1
             Loop
             Dim co As New ChartObject(ws, "Chart " & n)
-            If XlChartType IsNot Nothing Then co.Chart.ChartType = CType(XlChartType, XlChartType)
             ws.ChartList.Add(co)
             ws.Book.App.OnChanged()
             Return New Shape(co)
@@ -72,10 +66,6 @@ Namespace Microsoft.Office.Interop.Excel
         Friend ReadOnly Owner As Chart
         Public Property OnAction As Object
         Public Property Text As Object = ""
-        Public Property Left As Single
-        Public Property Top As Single
-        Public Property Width As Single
-        Public Property Height As Single
         Public ReadOnly Property Font As New Font()
         Public ReadOnly Property TextFrame2 As New TextFrame2()
 
@@ -88,7 +78,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         ''' <summary>A chart object becomes the active chart; a label becomes the selection.</summary>
-        Public Function [Select](Optional ByVal Replace As Object = Nothing) As Object
+        Public Function [Select]() As Object
             If ChartObj IsNot Nothing Then Return ChartObj.Select()
             Owner.Book.App.SelectObject(Me, Owner)
             Return True
@@ -108,7 +98,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Public Function AddLabel(ByVal Orientation As MsoTextOrientation, ByVal Left As Single, ByVal Top As Single, ByVal Width As Single, ByVal Height As Single) As Shape
-            Dim s As New Shape(chart) With {.Left = Left, .Top = Top, .Width = Width, .Height = Height}
+            Dim s As New Shape(chart)
             chart.Labels.Add(s)
             Return s
         End Function
@@ -128,9 +118,6 @@ Namespace Microsoft.Office.Interop.Excel
         Friend ReadOnly AxisMap As New Dictionary(Of Integer, Axis)
         Friend LastSignature As String = ""
         Public Property ChartType As XlChartType = XlChartType.xlColumnClustered
-        Public Property HasLegend As Boolean = True
-        Public Property HasTitle As Boolean
-        Public ReadOnly Property ChartTitle As New ChartTitle()
         Public ReadOnly Property ChartArea As ChartArea
         Public ReadOnly Property Legend As Legend
         Private ReadOnly groups As New List(Of ChartGroup) From {New ChartGroup()}
@@ -142,7 +129,7 @@ Namespace Microsoft.Office.Interop.Excel
             Me.Book = book
             ChartObj = co
             ChartArea = New ChartArea(Me)
-            Legend = New Legend(Me)
+            Legend = New Legend()
         End Sub
 
         Friend Sub OnCalculate()
@@ -173,7 +160,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
 
         ''' <summary>A first column of text gives the categories, each other column a series, one point per row.</summary>
-        Public Sub SetSourceData(ByVal Source As Range, Optional ByVal PlotBy As Object = Nothing)
+        Public Sub SetSourceData(ByVal Source As Range)
             Me.Source = Source
             SeriesList.Clear()
             Dim ws = Source.Sheet
@@ -215,12 +202,12 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
 
         ''' <summary>Moves the chart to a new chart sheet (kept as the same chart object).</summary>
-        Public Function Location(ByVal Where As XlChartLocation, Optional ByVal Name As Object = Nothing) As Chart
-            If Where = XlChartLocation.xlLocationAsNewSheet AndAlso ChartObj IsNot Nothing Then
+        Public Function Location(ByVal Where As XlChartLocation, ByVal Name As Object) As Chart
+            If ChartObj IsNot Nothing Then
                 Dim ws = ChartObj.Sheet
                 ws.ChartList.Remove(ChartObj)
                 ChartObj = Nothing
-                SheetName = If(Name Is Nothing, Book.UniqueName("Chart"), CStr(Name))
+                SheetName = CStr(Name)
                 Book.Sheets.Insert(Book.Sheets.IndexOf(ws), Me)
                 Book.Active = Me
                 Book.App.SelectObject(ChartArea, Me)
@@ -248,7 +235,6 @@ Namespace Microsoft.Office.Interop.Excel
         Friend ReadOnly Chart As Chart
         Public Property Width As Double = 360
         Public Property Height As Double = 216
-        Public ReadOnly Property Format As New ChartFormat()
 
         Friend Sub New(ByVal chart As Chart)
             Me.Chart = chart
@@ -261,14 +247,7 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class Legend
-        Private ReadOnly chart As Chart
-
-        Friend Sub New(ByVal chart As Chart)
-            Me.chart = chart
-        End Sub
-
         Public Sub Delete()
-            chart.HasLegend = False
         End Sub
     End Class
 
@@ -278,10 +257,8 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class Axis
-        Public Property HasMajorGridlines As Boolean = True
         Public Property TickLabelPosition As XlTickLabelPosition = XlTickLabelPosition.xlTickLabelPositionNextToAxis
         Public Property MinimumScale As Double
-        Public Property MaximumScale As Double
         Public Property ReversePlotOrder As Boolean
         Public Property HasTitle As Boolean
         Public ReadOnly Property AxisTitle As New ChartTitle()
@@ -290,19 +267,12 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property MajorGridlines As Gridlines
 
         Public Sub New()
-            MajorGridlines = New Gridlines(Me)
+            MajorGridlines = New Gridlines()
         End Sub
     End Class
 
     Public Class Gridlines
-        Private ReadOnly axis As Axis
-
-        Friend Sub New(ByVal axis As Axis)
-            Me.axis = axis
-        End Sub
-
         Public Sub Delete()
-            axis.HasMajorGridlines = False
         End Sub
     End Class
 
@@ -434,8 +404,6 @@ Namespace Microsoft.Office.Interop.Excel
                 For Each v In CType(src, Array)
                     list.Add(v)
                 Next
-            Else
-                list.Add(src)
             End If
             Return list
         End Function
@@ -518,7 +486,6 @@ Namespace Microsoft.Office.Interop.Excel
         Private _showCat As Boolean?
         Private _separator As Object
         Private _formula As String
-        Private _position As Object
         Public ReadOnly Property Format As New ChartFormat()
         Public ReadOnly Property Font As New Font()
 
@@ -558,15 +525,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
             Set(ByVal value As Object)
                 _separator = value
-            End Set
-        End Property
-
-        Public Property Position As Object
-            Get
-                Return If(_position, point.Series.DataLabels.Position)
-            End Get
-            Set(ByVal value As Object)
-                _position = value
             End Set
         End Property
 
@@ -612,7 +570,6 @@ Namespace Microsoft.Office.Interop.Excel
         Private _showValue As Boolean = True, _showCat As Boolean, _separator As Object, _position As Object = XlDataLabelPosition.xlLabelPositionCenter
         Public ReadOnly Property Font As New Font()
         Public Property NumberFormat As String = "General"
-        Public ReadOnly Property Format As New ChartFormat()
 
         Friend Sub New(ByVal s As Series)
             series = s
@@ -671,7 +628,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
             Set(ByVal value As Object)
                 _position = value
-                ForPoints(Sub(l) l.Position = value)
             End Set
         End Property
     End Class
@@ -741,14 +697,12 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class TextRange2
         Public ReadOnly Property Font As New Font2()
 
-        Public Function Characters(Optional ByVal Start As Object = Nothing, Optional ByVal Length As Object = Nothing) As TextRange2
+        Public Function Characters(Optional ByVal Start As Object = Nothing) As TextRange2
             Return New TextRange2()
         End Function
     End Class
 
     Public Class Font2
         Public ReadOnly Property Fill As New FillFormat()
-        Public Property Size As Single = 10
-        Public Property Name As String = "Calibri"
     End Class
 End Namespace

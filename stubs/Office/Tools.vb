@@ -60,7 +60,6 @@ End Namespace
 
 Namespace Microsoft.Office.Tools.Ribbon
     Public Enum RibbonControlIdType
-        Custom = 0
         Office = 1
     End Enum
 
@@ -86,11 +85,6 @@ Namespace Microsoft.Office.Tools.Ribbon
 
     Public Class RibbonControlEventArgs
         Inherits EventArgs
-        Public ReadOnly Property Control As RibbonControl
-
-        Public Sub New(ByVal control As RibbonControl)
-            Me.Control = control
-        End Sub
     End Class
 
     Public MustInherit Class RibbonComponent
@@ -145,7 +139,7 @@ Namespace Microsoft.Office.Tools.Ribbon
 
         ''' <summary>What a user's click on the ribbon does.</summary>
         Public Sub PerformClick()
-            RaiseEvent Click(Me, New RibbonControlEventArgs(Me))
+            RaiseEvent Click(Me, New RibbonControlEventArgs())
         End Sub
     End Class
 

@@ -151,7 +151,7 @@ Namespace Microsoft.Office.Interop.Excel
                         c.Border = CInt(f(7))
                     Case "cond"
                         Dim ref = Calculator.ParseReference(f(1))
-                        Dim fc As New FormatCondition(New Range(ws, ref.R1, ref.C1, ref.R2, ref.C2), CInt(f(2)), CInt(f(3)), f(4), Nothing)
+                        Dim fc As New FormatCondition(New Range(ws, ref.R1, ref.C1, ref.R2, ref.C2), CInt(f(2)), CInt(f(3)), f(4))
                         fc.Font.Color = CInt(f(5))
                         If f(6) <> "" Then fc.InteriorColor = CInt(f(6))
                         fc.StopIfTrue = CBool(f(7))

@@ -16,12 +16,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Function Clone() As Cell
             Return DirectCast(MemberwiseClone(), Cell)
         End Function
-
-        Public ReadOnly Property IsDefault As Boolean
-            Get
-                Return Value Is Nothing AndAlso Formula Is Nothing AndAlso NumberFormat = "General" AndAlso HAlign = XlHAlign.xlHAlignGeneral AndAlso Not Wrap AndAlso Interior Is Nothing AndAlso FontColor Is Nothing AndAlso Border = XlLineStyle.xlLineStyleNone
-            End Get
-        End Property
     End Class
 
     Public Class Worksheet
@@ -32,7 +26,6 @@ Namespace Microsoft.Office.Interop.Excel
         Friend ReadOnly PivotList As New List(Of PivotTable)
         Friend ReadOnly ChartList As New List(Of ChartObject)
         Friend LastSelection As Range
-        Friend ProtectPassword As String
         Public Property Visible As XlSheetVisibility = XlSheetVisibility.xlSheetVisible
 
         Friend Sub New(ByVal book As Workbook, ByVal name As String)
@@ -49,12 +42,6 @@ Namespace Microsoft.Office.Interop.Excel
                 _name = value
                 Book.App.OnChanged()
             End Set
-        End Property
-
-        Public ReadOnly Property Parent As Workbook
-            Get
-                Return Book
-            End Get
         End Property
 
         Friend Shared Function Key(ByVal row As Integer, ByVal col As Integer) As Long
@@ -95,7 +82,7 @@ Namespace Microsoft.Office.Interop.Excel
             Return New Range(Me, ref.R1, ref.C1, ref.R2, ref.C2)
         End Function
 
-        Public Sub [Select](Optional ByVal Replace As Object = Nothing)
+        Public Sub [Select]()
             Activate()
         End Sub
 
@@ -106,16 +93,15 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Public Sub Protect(Optional ByVal Password As Object = Nothing)
-            ProtectPassword = If(Password Is Nothing, "", CStr(Password))
         End Sub
 
-        ''' <summary>Copies the sheet (cells, formats, conditional formats) next to Before or After.</summary>
-        Public Sub Copy(Optional ByVal Before As Object = Nothing, Optional ByVal After As Object = Nothing)
+        ''' <summary>Copies the sheet (cells, formats, conditional formats) next to After.</summary>
+        Public Sub Copy(ByVal After As Object)
             Dim n = 2
             Do While Book.FindSheet(_name & " (" & n & ")") IsNot Nothing
                 n += 1
             Loop
-            Dim index = If(After IsNot Nothing, Book.Sheets.IndexOf(After) + 1, If(Before IsNot Nothing, Book.Sheets.IndexOf(Before), Book.Sheets.Count))
+            Dim index = Book.Sheets.IndexOf(After) + 1
             Dim ws = Book.AddSheet(_name & " (" & n & ")", index)
             For Each kv In CellMap
                 ws.CellMap(kv.Key) = kv.Value.Clone()
@@ -129,14 +115,10 @@ Namespace Microsoft.Office.Interop.Excel
             ws.Activate()
         End Sub
 
-        Public Function PivotTables(Optional ByVal Index As Object = Nothing) As Object
-            If Index Is Nothing Then Return PivotList
-            If TypeOf Index Is String Then
-                Dim pt = PivotList.FirstOrDefault(Function(p) String.Equals(p.Name, Index, StringComparison.OrdinalIgnoreCase))
-                If pt Is Nothing Then Throw New System.Runtime.InteropServices.COMException("Unable to get the PivotTables property")
-                Return pt
-            End If
-            Return PivotList(CInt(Index) - 1)
+        Public Function PivotTables(ByVal Index As Object) As Object
+            Dim pt = PivotList.FirstOrDefault(Function(p) String.Equals(p.Name, Index, StringComparison.OrdinalIgnoreCase))
+            If pt Is Nothing Then Throw New System.Runtime.InteropServices.COMException("Unable to get the PivotTables property")
+            Return pt
         End Function
 
         Public Function ChartObjects(Optional ByVal Index As Object = Nothing) As Object
@@ -394,12 +376,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property Font As Font
-            Get
-                Return New Font(Function() If(FirstCell().FontColor, 0), Sub(v) ForEachCell(Sub(c) c.FontColor = v))
-            End Get
-        End Property
-
         Public ReadOnly Property Borders As Borders
             Get
                 Return New Borders(Me)
@@ -428,8 +404,7 @@ Namespace Microsoft.Office.Interop.Excel
             Return row >= R1 AndAlso row <= R2 AndAlso col >= C1 AndAlso col <= C2
         End Function
 
-        Public Function Copy(Optional ByVal Destination As Object = Nothing) As Object
-            App.CopiedRange = Me
+        Public Function Copy() As Object
             App.CutCopyMode = XlCutCopyMode.xlCopy
             Return True
         End Function
@@ -481,10 +456,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property Size As Object = 11
         Public Property FontStyle As Object = "Regular"
 
-        Friend Sub New(ByVal getter As Func(Of Integer), ByVal setter As Action(Of Integer))
-            Me.getter = getter : Me.setter = setter
-        End Sub
-
         Friend Sub New()
             Dim color = 0
             getter = Function() color
@@ -520,7 +491,6 @@ Namespace Microsoft.Office.Interop.Excel
 
     ''' <summary>The rules that touch a range, in priority order (index 1 is applied first).</summary>
     Public Class FormatConditions
-        Implements IEnumerable
         Private ReadOnly rng As Range
 
         Friend Sub New(ByVal rng As Range)
@@ -531,8 +501,8 @@ Namespace Microsoft.Office.Interop.Excel
             Return rng.Sheet.Conditions.Where(Function(f) f.AppliesTo.Intersects(rng)).ToList()
         End Function
 
-        Public Function Add(ByVal Type As XlFormatConditionType, Optional ByVal [Operator] As Object = Nothing, Optional ByVal Formula1 As Object = Nothing, Optional ByVal Formula2 As Object = Nothing) As FormatCondition
-            Dim fc As New FormatCondition(rng, Type, If([Operator] Is Nothing, XlFormatConditionOperator.xlBetween, CInt([Operator])), CStr(Formula1), If(Formula2 Is Nothing, Nothing, CStr(Formula2)))
+        Public Function Add(ByVal Type As XlFormatConditionType, ByVal [Operator] As Object, Optional ByVal Formula1 As Object = Nothing) As FormatCondition
+            Dim fc As New FormatCondition(rng, Type, CInt([Operator]), CStr(Formula1))
             rng.Sheet.Conditions.Add(fc)
             rng.App.OnChanged()
             Return fc
@@ -549,10 +519,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Return List()(CInt(Index) - 1)
             End Get
         End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List().GetEnumerator()
-        End Function
     End Class
 
     Public Class FormatCondition
@@ -560,15 +526,14 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property Type As Integer
         Public ReadOnly Property [Operator] As Integer
         Public ReadOnly Property Formula1 As String
-        Public ReadOnly Property Formula2 As String
         Public Property StopIfTrue As Object = True
         Public ReadOnly Property Font As New Font()
         Public ReadOnly Property Interior As Interior
         Friend InteriorColor As Integer? = Nothing
 
-        Friend Sub New(ByVal appliesTo As Range, ByVal type As Integer, ByVal op As Integer, ByVal f1 As String, ByVal f2 As String)
+        Friend Sub New(ByVal appliesTo As Range, ByVal type As Integer, ByVal op As Integer, ByVal f1 As String)
             Me.AppliesTo = appliesTo
-            Me.Type = type : Me.Operator = op : Formula1 = f1 : Formula2 = f2
+            Me.Type = type : Me.Operator = op : Formula1 = f1
             Interior = New Interior(Function() If(InteriorColor, 16777215), Sub(v) InteriorColor = v)
         End Sub
 
@@ -579,7 +544,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Friend Function CopyTo(ByVal ws As Worksheet) As FormatCondition
-            Dim fc As New FormatCondition(New Range(ws, AppliesTo.R1, AppliesTo.C1, AppliesTo.R2, AppliesTo.C2), Type, [Operator], Formula1, Formula2)
+            Dim fc As New FormatCondition(New Range(ws, AppliesTo.R1, AppliesTo.C1, AppliesTo.R2, AppliesTo.C2), Type, [Operator], Formula1)
             fc.StopIfTrue = StopIfTrue
             fc.Font.Color = Font.Color
             fc.InteriorColor = InteriorColor
@@ -591,10 +556,7 @@ Namespace Microsoft.Office.Interop.Excel
             If Type <> XlFormatConditionType.xlCellValue OrElse v Is Nothing OrElse TypeOf v Is String OrElse TypeOf v Is Boolean Then Return False
             Dim x = Calculator.ToNumber(v)
             Dim a = Calculator.ToNumber(New Calculator(AppliesTo.Sheet.Book).Evaluate(Formula1, AppliesTo.Sheet))
-            Dim b = If(Formula2 Is Nothing, 0, Calculator.ToNumber(New Calculator(AppliesTo.Sheet.Book).Evaluate(Formula2, AppliesTo.Sheet)))
             Select Case [Operator]
-                Case XlFormatConditionOperator.xlBetween : Return x >= Math.Min(a, b) AndAlso x <= Math.Max(a, b)
-                Case XlFormatConditionOperator.xlNotBetween : Return x < Math.Min(a, b) OrElse x > Math.Max(a, b)
                 Case XlFormatConditionOperator.xlEqual : Return x = a
                 Case XlFormatConditionOperator.xlNotEqual : Return x <> a
                 Case XlFormatConditionOperator.xlGreater : Return x > a
@@ -606,14 +568,12 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class PivotTable
-        Friend ReadOnly Sheet As Worksheet
         Friend ReadOnly Area As Range
         Public Property Name As String
         Public Property InGridDropZones As Boolean
         Public Property RowLayout As XlLayoutRowType = XlLayoutRowType.xlCompactRow
 
         Friend Sub New(ByVal sheet As Worksheet, ByVal name As String, ByVal r1 As Integer, ByVal c1 As Integer, ByVal r2 As Integer, ByVal c2 As Integer)
-            Me.Sheet = sheet
             Me.Name = name
             Area = New Range(sheet, r1, c1, r2, c2)
         End Sub
