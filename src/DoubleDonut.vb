@@ -12,12 +12,13 @@ Module DoubleDonut
         Dim sayi As Integer = 0
         ' Main units in order of first appearance.
         For i = 1 To n
+            Dim ana As String = CStr(alan(i, 1).value)
             Dim k As Integer = 0
-            Do While k < sayi And anabirim(k) <> CStr(alan(i, 1).value)
+            Do While k < sayi And anabirim(k) <> ana
                 k = k + 1
             Loop
             If k = sayi Then
-                anabirim(k) = CStr(alan(i, 1).value)
+                anabirim(k) = ana
                 sayi = sayi + 1
             End If
             toplam(k) = toplam(k) + alan(i, 3).value
