@@ -17,25 +17,28 @@ Partial Module Waterfall
         Dim yeni5 As Excel.Range = Application.Range(Globals.ThisAddIn.Application.Worksheets("…").Cells(sonalan(wfsayac).Row, sonalan(wfsayac).Column - 3), Globals.ThisAddIn.Application.Worksheets("…").Cells(sonalan(wfsayac).Row + sonalan(wfsayac).Rows.Count, sonalan(wfsayac).Column + sonalan(wfsayac).Columns.Count))
         yeni5.NumberFormat = ilkalan(wfsayac)(2)(2).numberformat
         Dim degisken As Integer
+        ' A series setting overrides its points' own, so the series is made visible before the
+        ' points are hidden or shown.
+        grafx.SeriesCollection(1).Fill.Visible = MsoTriState.msoTrue
         ' Skips the first and last points, which are the start and total bars.
         For degisken = 2 To sonalan(wfsayac).Rows.Count - 1
             grafx.SeriesCollection(1).Points(degisken).Fill.Visible = MsoTriState.msoFalse
             grafx.SeriesCollection(2).Points(degisken).ApplyDataLabels()
             grafx.SeriesCollection(2).Points(degisken).DataLabel.formula = "=…!" + Globals.ThisAddIn.Application.Worksheets("…").Cells(degisken + sonalan(wfsayac).Row - 1, 8).address
-            grafx.SeriesCollection(1).Points(degisken).Format.Line.ForeColor.RGB = rx1(wfsayac)
+            grafx.SeriesCollection(1).Points(degisken).Format.Line.ForeColor.RGB = ColorTranslator.ToOle(rx1(wfsayac))
             ' A zero change counts as falling and takes rx3.
             If sonalan(wfsayac)(5)(degisken).value - sonalan(wfsayac)(4)(degisken).value > 0 Then
-                grafx.SeriesCollection(2).Points(degisken).Format.Fill.ForeColor.RGB = rx2(wfsayac)
+                grafx.SeriesCollection(2).Points(degisken).Format.Fill.ForeColor.RGB = ColorTranslator.ToOle(rx2(wfsayac))
                 renk = rx2(wfsayac)
             Else
-                grafx.SeriesCollection(2).Points(degisken).Format.Fill.ForeColor.RGB = rx3(wfsayac)
+                grafx.SeriesCollection(2).Points(degisken).Format.Fill.ForeColor.RGB = ColorTranslator.ToOle(rx3(wfsayac))
                 renk = rx3(wfsayac)
             End If
             ' Bars marked "A" or "B" in column 10 show their series 1 bar in the same rise or fall
             ' colour.
             If yenisayfa.Cells(sonalan(wfsayac).Row + degisken - 1, 10).value = "A" Or yenisayfa.Cells(sonalan(wfsayac).Row + degisken - 1, 10).value = "B" Then
                 grafx.SeriesCollection(1).Points(degisken).Fill.Visible = MsoTriState.msoTrue
-                grafx.SeriesCollection(1).Points(degisken).Format.Fill.ForeColor.RGB = renk
+                grafx.SeriesCollection(1).Points(degisken).Format.Fill.ForeColor.RGB = ColorTranslator.ToOle(renk)
                 grafx.SeriesCollection(1).Points(degisken).Format.Line.visible = MsoTriState.msoTrue
             Else
                 grafx.SeriesCollection(1).Points(degisken).Fill.Visible = MsoTriState.msoFalse
@@ -54,8 +57,7 @@ Partial Module Waterfall
         For elimsayac As Integer = 1 To ilkalan(wfsayac).Columns.Count - 2
             With grafx
                 .SeriesCollection(1).Points(ayak(elimsayac)).Fill.Visible = MsoTriState.msoTrue '1.yığın görünür
-                .SeriesCollection(1).Fill.Visible = MsoTriState.msoTrue
-                .SeriesCollection(1).Points(ayak(elimsayac)).Format.Fill.ForeColor.RGB = rx1(wfsayac)
+                .SeriesCollection(1).Points(ayak(elimsayac)).Format.Fill.ForeColor.RGB = ColorTranslator.ToOle(rx1(wfsayac))
                 .SeriesCollection(1).Points(ayak(elimsayac)).Format.Line.Visible = MsoTriState.msoTrue
                 .SeriesCollection(1).Points(ayak(elimsayac)).Format.Line.ForeColor.RGB = RGB(0, 0, 0)
                 .SeriesCollection(1).Points(ayak(elimsayac)).ApplyDataLabels()

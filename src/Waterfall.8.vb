@@ -83,8 +83,8 @@ Partial Module Waterfall
             ' Points 1 and Rows.Count-1 are the start and end bars. The loop below handles the
             ' points between them. For example, with 7 rows, point 1 is the start, point 6 is the
             ' end, and points 2 to 5 are the steps.
-            .SeriesCollection(1).Points(1).Format.Fill.ForeColor.RGB = rx1(wfsayac)
-            .SeriesCollection(1).Points(ilkalan(wfsayac).Rows.Count - 1).Format.Fill.ForeColor.RGB = rx1(wfsayac)
+            .SeriesCollection(1).Points(1).Format.Fill.ForeColor.RGB = ColorTranslator.ToOle(rx1(wfsayac))
+            .SeriesCollection(1).Points(ilkalan(wfsayac).Rows.Count - 1).Format.Fill.ForeColor.RGB = ColorTranslator.ToOle(rx1(wfsayac))
 
             .SeriesCollection(1).Points(1).Format.Line.Visible = MsoTriState.msoTrue
             .SeriesCollection(1).Points(ilkalan(wfsayac).Rows.Count - 1).Format.Line.Visible = MsoTriState.msoTrue
@@ -127,10 +127,10 @@ Partial Module Waterfall
 
                 ' A value of exactly zero takes the rx3 colour, the same as a negative value.
                 If sayilar(wfsayac, j + 1, 1) > 0 Then
-                    .SeriesCollection(2).Points(j).Format.Fill.ForeColor.RGB = rx2(wfsayac)
+                    .SeriesCollection(2).Points(j).Format.Fill.ForeColor.RGB = ColorTranslator.ToOle(rx2(wfsayac))
                     renk = rx2(wfsayac)
                 Else
-                    .SeriesCollection(2).Points(j).Format.Fill.ForeColor.RGB = rx3(wfsayac)
+                    .SeriesCollection(2).Points(j).Format.Fill.ForeColor.RGB = ColorTranslator.ToOle(rx3(wfsayac))
                     renk = rx3(wfsayac)
                 End If
 
@@ -141,9 +141,9 @@ Partial Module Waterfall
                     .SeriesCollection(1).Points(j).Format.Line.ForeColor.RGB = RGB(0, 0, 0)
 
                     If (yazilar(wfsayac, j + 1, 2) = "A") Then
-                        .SeriesCollection(1).Points(j).Format.Fill.ForeColor.RGB = rx2(wfsayac)
+                        .SeriesCollection(1).Points(j).Format.Fill.ForeColor.RGB = ColorTranslator.ToOle(rx2(wfsayac))
                     Else
-                        .SeriesCollection(1).Points(j).Format.Fill.ForeColor.RGB = rx3(wfsayac)
+                        .SeriesCollection(1).Points(j).Format.Fill.ForeColor.RGB = ColorTranslator.ToOle(rx3(wfsayac))
                     End If
                 Else
                     .SeriesCollection(1).Points(j).Fill.Visible = MsoTriState.msoFalse

@@ -42,16 +42,16 @@ Module Waterfall
             ' negative.
             grafx.SeriesCollection(2).Points(a).DataLabel.formula = "=…!" + sonalan(wfsayac)(4)(a + 1).address
             If sonalan(wfsayac)(4)(a + 1).value > 0 Then
-                grafx.SeriesCollection(2).Points(a).Format.Fill.ForeColor.RGB = rx2(wfsayac)
+                grafx.SeriesCollection(2).Points(a).Format.Fill.ForeColor.RGB = ColorTranslator.ToOle(rx2(wfsayac))
                 renk = rx2(wfsayac)
             Else
-                grafx.SeriesCollection(2).Points(a).Format.Fill.ForeColor.RGB = rx3(wfsayac)
+                grafx.SeriesCollection(2).Points(a).Format.Fill.ForeColor.RGB = ColorTranslator.ToOle(rx3(wfsayac))
                 renk = rx3(wfsayac)
             End If
             ' Marked bars get series 1 filled in the bar colour with a black 1-point outline.
             If (yazilar(wfsayac, a + 1, 2) = "A" Or yazilar(wfsayac, a + 1, 2) = "B") And a > 1 Then
                 grafx.SeriesCollection(1).Points(a).Fill.Visible = msoTrue
-                grafx.SeriesCollection(1).Points(a).format.fill.ForeColor.rgb = renk
+                grafx.SeriesCollection(1).Points(a).format.fill.ForeColor.rgb = ColorTranslator.ToOle(renk)
                 grafx.SeriesCollection(1).Points(a).Format.Line.visible = msoTrue
                 grafx.SeriesCollection(1).Points(a).Format.Line.forecolor.rgb = RGB(0, 0, 0)
                 grafx.SeriesCollection(1).Points(a).Format.Line.transparency = 0
@@ -63,8 +63,8 @@ Module Waterfall
         Next
         ' The end points lie outside the loop and always show rx1.
         grafx.SeriesCollection(1).Points(1).Fill.Visible = msoTrue
-        grafx.SeriesCollection(1).Points(1).Format.Fill.ForeColor.RGB = rx1(wfsayac)
+        grafx.SeriesCollection(1).Points(1).Format.Fill.ForeColor.RGB = ColorTranslator.ToOle(rx1(wfsayac))
         grafx.SeriesCollection(1).Points(sonalan(wfsayac).Rows.Count).Fill.Visible = msoTrue
-        grafx.SeriesCollection(1).Points(sonalan(wfsayac).Rows.Count).Format.Fill.ForeColor.RGB = rx1(wfsayac)
+        grafx.SeriesCollection(1).Points(sonalan(wfsayac).Rows.Count).Format.Fill.ForeColor.RGB = ColorTranslator.ToOle(rx1(wfsayac))
     End Sub
 End Module

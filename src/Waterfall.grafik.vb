@@ -84,7 +84,7 @@ Partial Module Waterfall
             .SeriesCollection(2).Format.Line.ForeColor.RGB = RGB(0, 0, 0)
             ' Point 1 is drawn as a filled bar in rx1 with a white label. The step loop below
             ' starts at point 2.
-            .SeriesCollection(1).Points(1).Format.Fill.ForeColor.rgb = rx1(wfsayac)
+            .SeriesCollection(1).Points(1).Format.Fill.ForeColor.rgb = ColorTranslator.ToOle(rx1(wfsayac))
             .SeriesCollection(1).Points(1).Format.Line.Visible = Microsoft.Office.Core.MsoTriState.msoTrue
             .SeriesCollection(1).Points(1).Format.Line.ForeColor.RGB = RGB(0, 0, 0)
             .SeriesCollection(1).Points(1).ApplyDataLabels()
@@ -123,10 +123,10 @@ Partial Module Waterfall
             ' A rise takes rx2, and a fall or no change takes rx3. renk keeps the chosen colour
             ' for the series 1 segment below.
             If sonalan(wfsayac)(5)(i).value - sonalan(wfsayac)(4)(i).value > 0 Then
-                graf(wfsayac).SeriesCollection(2).Points(i).Format.Fill.ForeColor.rgb = rx2(wfsayac)
+                graf(wfsayac).SeriesCollection(2).Points(i).Format.Fill.ForeColor.rgb = ColorTranslator.ToOle(rx2(wfsayac))
                 renk = rx2(wfsayac)
             Else
-                graf(wfsayac).SeriesCollection(2).Points(i).Format.Fill.ForeColor.rgb = rx3(wfsayac)
+                graf(wfsayac).SeriesCollection(2).Points(i).Format.Fill.ForeColor.rgb = ColorTranslator.ToOle(rx3(wfsayac))
                 renk = rx3(wfsayac)
             End If
 
@@ -134,7 +134,7 @@ Partial Module Waterfall
             ' the whole stacked column shows. For other rows it stays hidden.
             If sx(wfsayac)(1)(i).value = "A" Or sx(wfsayac)(1)(i).value = "B" Then
                 graf(wfsayac).SeriesCollection(1).Points(i).Fill.Visible = Microsoft.Office.Core.MsoTriState.msoTrue
-                graf(wfsayac).SeriesCollection(1).Points(i).Format.Fill.ForeColor.RGB = renk
+                graf(wfsayac).SeriesCollection(1).Points(i).Format.Fill.ForeColor.RGB = ColorTranslator.ToOle(renk)
                 graf(wfsayac).SeriesCollection(1).Points(i).Format.Line.ForeColor.RGB = RGB(0, 0, 0)
             Else
                 graf(wfsayac).SeriesCollection(1).Points(i).Fill.Visible = Microsoft.Office.Core.MsoTriState.msoFalse
@@ -146,8 +146,7 @@ Partial Module Waterfall
 
             With graf(wfsayac)
                 .SeriesCollection(1).Points(ayak(j)).Fill.Visible = Microsoft.Office.Core.MsoTriState.msoTrue
-                .SeriesCollection(1).Fill.Visible = Microsoft.Office.Core.MsoTriState.msoTrue
-                .SeriesCollection(1).Points(ayak(j)).Format.Fill.ForeColor.rgb = rx1(wfsayac)
+                .SeriesCollection(1).Points(ayak(j)).Format.Fill.ForeColor.rgb = ColorTranslator.ToOle(rx1(wfsayac))
                 .SeriesCollection(1).Points(ayak(j)).Format.Line.Visible = Microsoft.Office.Core.MsoTriState.msoTrue
                 .SeriesCollection(1).Points(ayak(j)).Format.Line.ForeColor.RGB = RGB(0, 0, 0)
                 .SeriesCollection(1).Points(ayak(j)).ApplyDataLabels()

@@ -645,8 +645,9 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class FillFormat
+        Private Shared lastStamp As Long
         Private ReadOnly parent As FillFormat
-        Private _visible As Integer?
+        Private _visible As Integer?, visibleStamp As Long
         Public ReadOnly Property ForeColor As ColorFormat
         Public Property Transparency As Single
         Public Property Weight As Single = 0.75
@@ -656,15 +657,18 @@ Namespace Microsoft.Office.Interop.Excel
             ForeColor = New ColorFormat(parent?.ForeColor)
         End Sub
 
-        ''' <summary>Takes MsoTriState or Boolean; reads back as MsoTriState.</summary>
+        ''' <summary>Takes MsoTriState or Boolean; reads back as MsoTriState. As in Excel, setting it on
+        ''' a series applies to every point, over what was set on a point before.</summary>
         Public Property Visible As Object
             Get
-                If _visible.HasValue Then Return CType(_visible.Value, MsoTriState)
+                If _visible.HasValue AndAlso (parent Is Nothing OrElse visibleStamp > parent.visibleStamp) Then Return CType(_visible.Value, MsoTriState)
                 If parent IsNot Nothing Then Return parent.Visible
                 Return MsoTriState.msoTrue
             End Get
             Set(ByVal value As Object)
                 _visible = If(CBool(value), MsoTriState.msoTrue, MsoTriState.msoFalse)
+                lastStamp += 1
+                visibleStamp = lastStamp
             End Set
         End Property
     End Class
@@ -677,15 +681,15 @@ Namespace Microsoft.Office.Interop.Excel
             Me.parent = parent
         End Sub
 
-        ''' <summary>One OLE colour integer, from RGB() or a System.Drawing.Color; -1 when never set.</summary>
-        Public Property RGB As Object
+        ''' <summary>An RGB() integer, as Excel's MsoRGBType; -1 when never set.</summary>
+        Public Property RGB As Integer
             Get
                 If _rgb.HasValue Then Return _rgb.Value
                 If parent IsNot Nothing Then Return parent.RGB
                 Return -1
             End Get
-            Set(ByVal value As Object)
-                _rgb = Interior.OleColor(value)
+            Set(ByVal value As Integer)
+                _rgb = value
             End Set
         End Property
     End Class

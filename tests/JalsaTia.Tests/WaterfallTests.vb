@@ -84,6 +84,10 @@ Public Class WaterfallTests
             Assert.Equal(Ole(DialogWF.renkwf1), CInt(Pt(ch, 1, subtotal).Format.Fill.ForeColor.RGB))
         Next
         Assert.Equal({40.0, 30, 70}, {Values(ch, 1)(0), Values(ch, 1)(3), Values(ch, 1)(6)})
+        ' The steps' base bars stay hidden under the subtotals.
+        For Each stepPoint In {2, 3, 5, 6}
+            Assert.Equal(MsoTriState.msoFalse, Pt(ch, 1, stepPoint).Fill.Visible)
+        Next
         ' Step labels read the differences in column H: Costs 2022 to 2023 is -30.
         Assert.Equal("-30", Pt(ch, 2, 3).DataLabel.Text)
         window.Close()
@@ -155,6 +159,7 @@ Public Class WaterfallTests
         ' Total 2023 follows the edited cost: 120 - 30 = 90, and the Costs step turns into a rise.
         Assert.Equal(90.0, Values(ch, 1)(3))
         Assert.Equal(Ole(DialogWF.renkwf2), CInt(Pt(ch, 2, 3).Format.Fill.ForeColor.RGB))
+        Assert.Equal(MsoTriState.msoFalse, Pt(ch, 1, 3).Fill.Visible)
         window.Close()
     End Sub
 End Class
