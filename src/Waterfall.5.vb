@@ -12,32 +12,37 @@ Partial Module Waterfall
         Try
             sonuc = Ek1.check1(ilkalan(wfsayac), "wf")
         Catch ex As Exception
+            sonuc = False
         End Try
         If sonuc Then
             ilksayfa(wfsayac).Activate()
             ' Turns Excel events off so cell writes made during the refresh do not fire event
-            ' handlers.
+            ' handlers. Finally turns them on again even when the refresh fails.
             Globals.ThisAddIn.Application.EnableEvents = False
-            If ilkalan(wfsayac).Columns.Count > 2 Then
-                ' Each adjacent pair of value columns (zz+1, zz+2) gives one pass, so three
-                ' columns give one pass and four give two.
-                For w = 1 To ilkalan(wfsayac).Columns.Count - 2
-                    adim1(w)
+            Try
+                If ilkalan(wfsayac).Columns.Count > 2 Then
+                    ' Each adjacent pair of value columns (zz+1, zz+2) gives one pass, so three
+                    ' columns give one pass and four give two.
+                    For w = 1 To ilkalan(wfsayac).Columns.Count - 2
+                        adim1(w)
+                        sonsayfa(wfsayac).Activate()
+                        tabloyenile(w)
+                    Next
+                    grafikyenile(grf)
+                Else
+                    adim2()
                     sonsayfa(wfsayac).Activate()
-                    tabloyenile(w)
-                Next
-                grafikyenile(grf)
-            Else
-                adim2()
-                sonsayfa(wfsayac).Activate()
-                tabloyenile2()
-                grafikyenile2(grf)
-            End If
-            Globals.ThisAddIn.Application.EnableEvents = True
-            wfsayac = wfsayac2
+                    tabloyenile2()
+                    grafikyenile2(grf)
+                End If
+            Finally
+                Globals.ThisAddIn.Application.EnableEvents = True
+                wfsayac = wfsayac2
+            End Try
             ' Uses wfs here because wfsayac already holds the caller's value again.
             ilksayfa(wfs).Activate()
         Else
+            wfsayac = wfsayac2
             MsgBox("Non-numeric value for numeric field in Table", , "Data Table Error")
         End If
     End Sub

@@ -30,12 +30,11 @@ Partial Module Waterfall
             If Globals.ThisAddIn.Application.Selection.columns.count > 1 And Globals.ThisAddIn.Application.Selection.rows.count > 2 Then
                 wfsayac = wfsayac + 1
                 ilkalan(wfsayac) = Globals.ThisAddIn.Application.Selection
-                ' If check1 throws, a keeps its True default and the selection is treated as
-                ' valid.
+                ' If check1 throws, the selection is treated as not valid.
                 Try
                     a = Ek1.check1(ilkalan(wfsayac), "wf")
                 Catch ex As Exception
-
+                    a = False
                 End Try
                 If a = True Then
                     ' Color is a structure, so each chart keeps its own copy of the dialog
@@ -63,6 +62,8 @@ Partial Module Waterfall
                         grafik(ilkalan(wfsayac).Columns.Count - 2)
                     End If
                 Else
+                    ' A refused table gives its slot back.
+                    wfsayac = wfsayac - 1
                     MsgBox("Non-numeric value for numeric field in Table", , "Data Table Error")
                 End If
             Else

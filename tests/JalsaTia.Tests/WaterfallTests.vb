@@ -141,6 +141,13 @@ Public Class WaterfallTests
         Host.Sheet.Range("B3").Value = -40
         Assert.Equal(Ole(DialogWF.renkwf3), CInt(Pt(ch, 2, 2).Format.Fill.ForeColor.RGB))
         Assert.Equal("-40", Pt(ch, 2, 2).DataLabel.Text)
+        ' A refresh that fails on a blank total label leaves Excel's events on: with the label
+        ' back, the chart follows again.
+        Host.Sheet.Range("A6").Value = Nothing
+        Record.Exception(Sub() Host.Sheet.Range("B3").Value = 0)
+        Host.Sheet.Range("A6").Value = "End"
+        Host.Sheet.Range("B3").Value = 40
+        Assert.Equal({100.0, 100, 110, 20, 20}, Values(ch, 1))
         window.Close()
     End Sub
 
