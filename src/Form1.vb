@@ -46,13 +46,14 @@ Public Class Form1
     End Sub
     Private Sub WebBrowser1_NewWindow(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles WebBrowser1.NewWindow
         ' With no recorded link the new window is not cancelled; only absolute http or https
-        ' targets reach the default browser.
+        ' targets reach the default browser. A link is used once.
         If url <> Nothing Then
             e.Cancel = True
             Dim target As Uri = Nothing
             If Uri.TryCreate(url, UriKind.Absolute, target) AndAlso (target.Scheme = Uri.UriSchemeHttp OrElse target.Scheme = Uri.UriSchemeHttps) Then
                 System.Diagnostics.Process.Start(target.AbsoluteUri)
             End If
+            url = Nothing
         Else
         End If
     End Sub
