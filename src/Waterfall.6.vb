@@ -60,8 +60,9 @@ Partial Module Waterfall
                     form2 = form2.Substring(2, cc - 1)
                     ' Worked example: for "=0+Data!A1:B5" (length 13, bb 12), dd is 2 and ee is 7,
                     ' which gives sheet "Data" and range "A1:B5". A sheet name that itself
-                    ' contains "+" or "!" splits in the wrong place.
-                    sayfa = form1.Substring(dd + 1, ee - dd - 1)
+                    ' contains "+" or "!" splits in the wrong place. A name with spaces comes
+                    ' quoted, as in "=+'Sales data'!A1:B5", and loses its quotes.
+                    sayfa = form1.Substring(dd + 1, ee - dd - 1).Trim("'"c)
                     chc = form1.Substring(ee + 1, bb - ee)
                     ilksayfa(wfsayac) = Globals.ThisAddIn.Application.Worksheets(sayfa)
                     ilkalan(wfsayac) = Globals.ThisAddIn.Application.Worksheets(sayfa).range(chc)

@@ -154,13 +154,15 @@ Public Class WaterfallTests
     <Fact>
     Sub ReopenedWorkbook_HooksItsChartsAgain()
         Dim window = Host.Start(ThreeColumns)
+        ' The register quotes a sheet name with a space.
+        Host.Sheet.Name = "Sales data"
         Build("A1:D4")
         Dim path = IO.Path.GetTempFileName()
         Host.App.ActiveWorkbook.SaveAs(path)
         window.Close()
         window = ExcelHost.Program.Start(path)
         IO.File.Delete(path)
-        Host.App.Worksheets("Data").Activate()
+        Host.App.Worksheets("Sales data").Activate()
         Host.Sheet.Range("C3").Value = -30
         Dim ch = Host.Sheet.ChartObjects(1).Chart
         ' Total 2023 follows the edited cost: 120 - 30 = 90, and the Costs step turns into a rise.
