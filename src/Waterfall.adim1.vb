@@ -21,7 +21,7 @@ Partial Module Waterfall
             Globals.ThisAddIn.Application.EnableEvents = False
             Try
                 If ilkalan(wfsayac).Columns.Count > 2 Then
-                    ' Each adjacent pair of value columns (zz+1, zz+2) gives one pass, so three
+                    ' Each adjacent pair of value columns (seri+1, seri+2) gives one pass, so three
                     ' columns give one pass and four give two.
                     For w = 1 To ilkalan(wfsayac).Columns.Count - 2
                         adim1(w)
@@ -47,35 +47,33 @@ Partial Module Waterfall
         End If
     End Sub
 
-    Public Sub adim1(ByVal zz As Integer)
-        wa = ilkalan(wfsayac).Row
-        wb = ilkalan(wfsayac).Column
-        wc = ilkalan(wfsayac).Rows.Count
-        wd = ilkalan(wfsayac).Columns.Count
-        ' Slots 2 to wc-1 are the steps. Slot 1 is the start bar and slot wc is the end bar.
-        For w = 2 To wc - 1
+    Public Sub adim1(ByVal seri As Integer)
+        satirsayisi = ilkalan(wfsayac).Rows.Count
+        ' Slots 2 to satirsayisi-1 are the steps. Slot 1 is the start bar and slot satirsayisi is
+        ' the end bar.
+        For w = 2 To satirsayisi - 1
             yazilar(wfsayac, w, 1) = ilkalan(wfsayac).Item(1)(w).value
         Next
         ' A blank cell here leaves value as Nothing, and ToString then throws.
-        yazilar(wfsayac, 1, 1) = ilkalan(wfsayac).Item(1)(wc).value.ToString & " " & ilkalan(wfsayac).Item(zz + 1)(1).value.ToString
-        yazilar(wfsayac, wc, 1) = ilkalan(wfsayac).Item(1)(wc).value.ToString & " " & ilkalan(wfsayac).Item(zz + 2)(1).value.ToString
+        yazilar(wfsayac, 1, 1) = ilkalan(wfsayac).Item(1)(satirsayisi).value.ToString & " " & ilkalan(wfsayac).Item(seri + 1)(1).value.ToString
+        yazilar(wfsayac, satirsayisi, 1) = ilkalan(wfsayac).Item(1)(satirsayisi).value.ToString & " " & ilkalan(wfsayac).Item(seri + 2)(1).value.ToString
         sayilar(wfsayac, 1, 1) = 0
         'hesaplamalar
-        sayilar(wfsayac, 1, 2) = (ilkalan(wfsayac).Item(zz + 1)(wc).value)
-        For w = 2 To wc - 1
-            sayilar(wfsayac, w, 1) = (ilkalan(wfsayac).Item(zz + 2)(w).value - ilkalan(wfsayac).Item(zz + 1)(w).value)
+        sayilar(wfsayac, 1, 2) = (ilkalan(wfsayac).Item(seri + 1)(satirsayisi).value)
+        For w = 2 To satirsayisi - 1
+            sayilar(wfsayac, w, 1) = (ilkalan(wfsayac).Item(seri + 2)(w).value - ilkalan(wfsayac).Item(seri + 1)(w).value)
         Next
-        For w = 1 To wc
+        For w = 1 To satirsayisi
             yazilar(wfsayac, w, 2) = "-"
         Next
-        For w = 2 To wc - 1
+        For w = 2 To satirsayisi - 1
             ' Running total, seeded by the start value in slot 1. For example, a start of 10 with
             ' changes -4 and -8 gives 6, then -2.
             sayilar(wfsayac, w, 2) = sayilar(wfsayac, w - 1, 2) + sayilar(wfsayac, w, 1)
         Next
-        sayilar(wfsayac, 1, 3) = (ilkalan(wfsayac).Item(zz + 1)(wc).value)
-        sayilar(wfsayac, wc, 3) = (ilkalan(wfsayac).Item(zz + 2)(wc).value)
-        For w = 2 To wc - 1
+        sayilar(wfsayac, 1, 3) = (ilkalan(wfsayac).Item(seri + 1)(satirsayisi).value)
+        sayilar(wfsayac, satirsayisi, 3) = (ilkalan(wfsayac).Item(seri + 2)(satirsayisi).value)
+        For w = 2 To satirsayisi - 1
             ' Marks a sign change of the running total: "A" when it turns positive, "B" when it
             ' turns negative. A total of exactly zero is never marked because the product is then
             ' zero. In the example above, step 3 gets "B".
@@ -88,7 +86,7 @@ Partial Module Waterfall
             End If
         Next
         ' formul secimi
-        For w = 2 To wc - 1
+        For w = 2 To satirsayisi - 1
             ' Height keeps the size of the change but takes the sign of the running total. A zero
             ' total gives a height of zero or less.
             If sayilar(wfsayac, w, 2) > 0 Then
@@ -97,23 +95,23 @@ Partial Module Waterfall
                 sayilar(wfsayac, w, 4) = -Math.Abs(sayilar(wfsayac, w, 1))
             End If
         Next
-        ' ppp picks the formula for each step, and each formula sets the next state: 4 then 3 for
-        ' plain steps, and 1, 2, 3 after a crossing. Later tests override earlier ones, so 6 beats
-        ' 5 and 5 beats 1.
-        ppp = 4
-        For w = 2 To wc - 1
+        ' formulno picks the formula for each step, and each formula sets the next state: 4 then 3
+        ' for plain steps, and 1, 2, 3 after a crossing. Later tests override earlier ones, so 6
+        ' beats 5 and 5 beats 1.
+        formulno = 4
+        For w = 2 To satirsayisi - 1
             If yazilar(wfsayac, w, 2) <> "-" Then
-                ppp = 1
+                formulno = 1
             End If
             If sayilar(wfsayac, w - 1, 2) = 0 Then
-                ppp = 5
+                formulno = 5
             End If
             If sayilar(wfsayac, w, 2) = 0 Then
                 If sayilar(wfsayac, w - 1, 2) > 0 Then
-                    ppp = 6
+                    formulno = 6
                 End If
             End If
-            Select Case ppp
+            Select Case formulno
                 Case 1
                     formul1(w)
                 Case 2
@@ -136,7 +134,7 @@ Partial Module Waterfall
     Public Sub formul1(ByVal i As Integer)
         sayilar(wfsayac, i, 3) = sayilar(wfsayac, i - 1, 2)
         sayilar(wfsayac, i, 4) = sayilar(wfsayac, i, 2)
-        ppp = 2
+        formulno = 2
     End Sub
     Public Sub formul2(ByVal i As Integer)
         If sayilar(wfsayac, i - 1, 2) > 0 Then
@@ -152,7 +150,7 @@ Partial Module Waterfall
                 sayilar(wfsayac, i, 3) = sayilar(wfsayac, i - 1, 4)
             End If
         End If
-        ppp = 3
+        formulno = 3
     End Sub
     Public Sub formul3(ByVal i As Integer)
         If sayilar(wfsayac, i - 1, 2) > 0 Then
@@ -203,14 +201,14 @@ Partial Module Waterfall
                 sayilar(wfsayac, i, 3) = sayilar(wfsayac, i - 1, 3)
             End If
         End If
-        ppp = 3
+        formulno = 3
     End Sub
     ''' <summary>
     ''' A step that starts from a zero total has its base at zero.
     ''' </summary>
     Public Sub formuly(ByVal i As Integer)
         sayilar(wfsayac, i, 3) = 0
-        ppp = 2
+        formulno = 2
     End Sub
     ''' <summary>
     ''' A step that falls to exactly zero from a positive total starts at zero, and its height is
@@ -219,6 +217,6 @@ Partial Module Waterfall
     Public Sub formulz(ByVal i As Integer)
         sayilar(wfsayac, i, 3) = 0
         sayilar(wfsayac, i, 4) = Math.Abs(sayilar(wfsayac, i, 1))
-        ppp = 2
+        formulno = 2
     End Sub
 End Module

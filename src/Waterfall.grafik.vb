@@ -3,20 +3,20 @@ Imports Microsoft.Office.Interop.Excel
 Partial Module Waterfall
     ''' <summary>
     ''' Builds waterfall chart number wfsayac from ilkalan on ilksayfa. It writes helper formulas,
-    ''' adds a stacked column chart over sonalan, then colours and records it. zv is how many extra
-    ''' points get their value shown when DialogWF.lab is set.
+    ''' adds a stacked column chart over sonalan, then colours and records it. serisayisi is how
+    ''' many extra points get their value shown when DialogWF.lab is set.
     ''' </summary>
-    Sub grafik(ByVal zv As Integer)
+    Sub grafik(ByVal serisayisi As Integer)
 
         Dim a As Integer
-        Dim i, f, sr, j As Integer, isim As String
+        Dim i, f, sr, j As Integer
         Dim ilksatir As Integer
         ' f counts the header row too. The loops below start at row 2, so each column pair writes
         ' f - 1 rows.
         f = ilkalan(wfsayac).Rows.Count
         sr = ilkalan(wfsayac).Columns.Count
-        ilksatir = ss + 1
-        ' Guards ss = -1, since worksheet rows start at 1.
+        ilksatir = ilksira + 1
+        ' Guards ilksira = -1, since worksheet rows start at 1.
         If ilksatir = 0 Then
             ilksatir = 1
         End If
@@ -75,8 +75,8 @@ Partial Module Waterfall
 
         With graf(wfsayac)
             .Legend.Delete()
-            .Axes(XlAxisGroup.xlPrimary, XlAxisGroup.xlPrimary).MajorGridlines.Delete()
-            .Axes(XlAxisGroup.xlSecondary, XlAxisGroup.xlPrimary).MajorGridlines.Delete()
+            .Axes(XlAxisType.xlCategory, XlAxisGroup.xlPrimary).MajorGridlines.Delete()
+            .Axes(XlAxisType.xlValue, XlAxisGroup.xlPrimary).MajorGridlines.Delete()
             ' A zero gap makes neighbouring columns touch.
             .ChartGroups(1).GapWidth = 0
             .SeriesCollection(1).Fill.Visible = Microsoft.Office.Core.MsoTriState.msoTrue
@@ -132,7 +132,7 @@ Partial Module Waterfall
 
             ' For rows marked "A" or "B", the series 1 segment is filled in the step colour, so
             ' the whole stacked column shows. For other rows it stays hidden.
-            If sx(wfsayac)(1)(i).value = "A" Or sx(wfsayac)(1)(i).value = "B" Then
+            If isaretler(wfsayac)(1)(i).value = "A" Or isaretler(wfsayac)(1)(i).value = "B" Then
                 graf(wfsayac).SeriesCollection(1).Points(i).Fill.Visible = Microsoft.Office.Core.MsoTriState.msoTrue
                 graf(wfsayac).SeriesCollection(1).Points(i).Format.Fill.ForeColor.RGB = ColorTranslator.ToOle(renk)
                 graf(wfsayac).SeriesCollection(1).Points(i).Format.Line.ForeColor.RGB = RGB(0, 0, 0)
@@ -165,7 +165,7 @@ Partial Module Waterfall
         If DialogWF.lab = True Then
 
             graf(wfsayac).SeriesCollection(1).ApplyDataLabels()
-            graf(wfsayac).Axes(XlAxisGroup.xlPrimary, XlAxisGroup.xlPrimary).TickLabelposition = XlTickLabelPosition.xlTickLabelPositionNone
+            graf(wfsayac).Axes(XlAxisType.xlCategory, XlAxisGroup.xlPrimary).TickLabelposition = XlTickLabelPosition.xlTickLabelPositionNone
 
             graf(wfsayac).SeriesCollection(1).DataLabels.ShowCategoryName = True
             ' Puts the category name and the value on separate lines.
@@ -179,17 +179,16 @@ Partial Module Waterfall
             graf(wfsayac).SeriesCollection(1).points(1).datalabel.font.size = 10
             graf(wfsayac).SeriesCollection(1).DataLabels.Position = XlDataLabelPosition.xlLabelPositionInsideEnd
 
-            For i = 1 To zv
-                ' The point index is (f - 1) * i + 1. With f = 5 and zv = 2, that is points 5 and
-                ' 9, so the series needs at least (f - 1) * zv + 1 points.
+            For i = 1 To serisayisi
+                ' The point index is (f - 1) * i + 1. With f = 5 and serisayisi = 2, that is points
+                ' 5 and 9, so the series needs at least (f - 1) * serisayisi + 1 points.
                 graf(wfsayac).SeriesCollection(1).points(((f) * i) - i + 1).DataLabel.ShowValue = True
                 graf(wfsayac).SeriesCollection(1).points(((f) * i) - i + 1).datalabel.font.size = 10
             Next
         End If
 
         If DialogWF.ys1 Then
-            isim = "PXWF" & wfsayac.ToString()
-            Globals.ThisAddIn.Application.ActiveChart.Location(XlChartLocation.xlLocationAsNewSheet, isim)
+            Globals.ThisAddIn.Application.ActiveChart.Location(XlChartLocation.xlLocationAsNewSheet, "PXWF" & wfsayac.ToString())
             ThisAddIn.form1_1.Hide()
 
         End If

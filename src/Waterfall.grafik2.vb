@@ -1,4 +1,3 @@
-Imports MySql.Data.MySqlClient
 Imports Microsoft.Office.Tools.Excel
 Imports Microsoft.Office.Interop
 Imports Microsoft
@@ -6,7 +5,6 @@ Imports Microsoft.Office.Core
 Imports System.Windows.Forms
 Imports Microsoft.Office.Interop.Excel
 Imports Microsoft.Office.Tools
-Imports Microsoft.Office.Tools.Excel.Extensions
 
 Partial Module Waterfall
 
@@ -52,7 +50,7 @@ Partial Module Waterfall
         Globals.ThisAddIn.Application.Selection.Font.name = "Ravie"
         Globals.ThisAddIn.Application.Selection.Font.Color = RGB(255, 0, 0)
         Globals.ThisAddIn.Application.Selection.text = "JalsaTia"
-        ' Character 5 of "JalsaTia" is the X, so that letter gets its own colour.
+        ' From character 5 on, the caption gets its own colour.
         Globals.ThisAddIn.Application.Selection.ShapeRange(1).TextFrame2.TextRange.Characters(5).Font.Fill.ForeColor.RGB = RGB(0, 256, 0)
         Globals.ThisAddIn.Application.ActiveChart.Shapes.Item(1).OnAction = 1
         ' The same PXWF name is written to the register below and used as the sheet name when the
@@ -69,8 +67,8 @@ Partial Module Waterfall
 
         With graf(wfsayac)
             .Legend.Delete()
-            .Axes(XlAxisGroup.xlPrimary, XlAxisGroup.xlPrimary).MajorGridlines.Delete()
-            .Axes(XlAxisGroup.xlSecondary, XlAxisGroup.xlPrimary).MajorGridlines.Delete()
+            .Axes(XlAxisType.xlCategory, XlAxisGroup.xlPrimary).MajorGridlines.Delete()
+            .Axes(XlAxisType.xlValue, XlAxisGroup.xlPrimary).MajorGridlines.Delete()
 
             ' A gap width of 0 makes adjacent bars touch.
             .ChartGroups(1).GapWidth = 0
@@ -153,7 +151,7 @@ Partial Module Waterfall
             ' own line, and only the first and last labels show their values.
             If DialogWF.lab Then
                 .SeriesCollection(1).ApplyDataLabels()
-                .Axes(XlAxisGroup.xlPrimary, XlAxisGroup.xlPrimary).TickLabelposition = XlTickLabelPosition.xlTickLabelPositionNone
+                .Axes(XlAxisType.xlCategory, XlAxisGroup.xlPrimary).TickLabelposition = XlTickLabelPosition.xlTickLabelPositionNone
                 .SeriesCollection(1).DataLabels.ShowCategoryName = True
                 .SeriesCollection(1).DataLabels.Separator = Chr(10)
                 .SeriesCollection(1).DataLabels.ShowCategoryName = True
@@ -170,9 +168,7 @@ Partial Module Waterfall
         ' Moving the chart comes after all formatting, since that formatting goes through
         ' ActiveChart and graf.
         If DialogWF.ys1 Then
-            Dim kaynak As String
-            kaynak = "PXWF" & wfsayac.ToString
-            Globals.ThisAddIn.Application.ActiveChart.Location(XlChartLocation.xlLocationAsNewSheet, kaynak)
+            Globals.ThisAddIn.Application.ActiveChart.Location(XlChartLocation.xlLocationAsNewSheet, "PXWF" & wfsayac.ToString)
             Call ThisAddIn.form1_1.Hide()
         End If
 

@@ -2,11 +2,11 @@ Imports Microsoft.Office.Interop
 Partial Module Waterfall
 
     ''' <summary>
-    ''' zz 1 writes the whole first block. Any higher zz appends that series below it and skips the
-    ''' table's first row.
+    ''' seri 1 writes the whole first block. Any higher seri appends that series below it and skips
+    ''' the table's first row.
     ''' </summary>
-    Sub tabloyenile(zz As Integer)
-        If zz = 1 Then
+    Sub tabloyenile(seri As Integer)
+        If seri = 1 Then
             For x1 = 1 To ilkalan(wfsayac).Rows.Count
                 sonalan(wfsayac).Cells(x1, 1) = yazilar(wfsayac, x1, 1)
                 sonalan(wfsayac).Cells(x1, 2) = sayilar(wfsayac, x1, 3)
@@ -28,19 +28,19 @@ Partial Module Waterfall
             Next
         Else
             For x1 = 2 To ilkalan(wfsayac).Rows.Count
-                ' The offset is (zz-1)*(n-1). With 5 rows, zz=2 writes table rows 2-5 into block
+                ' The offset is (seri-1)*(n-1). With 5 rows, seri=2 writes table rows 2-5 into block
                 ' rows 6-9, right after block one.
-                sonalan(wfsayac).Cells(x1 + (zz - 1) * ilkalan(wfsayac).Rows.Count - (zz - 1), 1) = yazilar(wfsayac, x1, 1)
-                sonalan(wfsayac).Cells(x1 + (zz - 1) * ilkalan(wfsayac).Rows.Count - (zz - 1), 2) = sayilar(wfsayac, x1, 3)
-                sonalan(wfsayac).Cells(x1 + (zz - 1) * ilkalan(wfsayac).Rows.Count - (zz - 1), 3) = sayilar(wfsayac, x1, 4)
-                yenisayfa.Cells(sonalan(wfsayac).Row - 1 + x1 + (zz - 1) * ilkalan(wfsayac).Rows.Count - (zz - 1), 10) = yazilar(wfsayac, x1, 2)
+                sonalan(wfsayac).Cells(x1 + (seri - 1) * ilkalan(wfsayac).Rows.Count - (seri - 1), 1) = yazilar(wfsayac, x1, 1)
+                sonalan(wfsayac).Cells(x1 + (seri - 1) * ilkalan(wfsayac).Rows.Count - (seri - 1), 2) = sayilar(wfsayac, x1, 3)
+                sonalan(wfsayac).Cells(x1 + (seri - 1) * ilkalan(wfsayac).Rows.Count - (seri - 1), 3) = sayilar(wfsayac, x1, 4)
+                yenisayfa.Cells(sonalan(wfsayac).Row - 1 + x1 + (seri - 1) * ilkalan(wfsayac).Rows.Count - (seri - 1), 10) = yazilar(wfsayac, x1, 2)
                 ' In appended blocks the marker starts only at row 3.
                 If x1 > 2 And x1 < ilkalan(wfsayac).Rows.Count Then
                     If sayilar(wfsayac, x1, 4) = 0 Then
                         If sayilar(wfsayac, x1, 3) < 0 Then
-                            sonalan(wfsayac).Cells(x1 + (zz - 1) * ilkalan(wfsayac).Rows.Count - (zz - 1), 3) = -0.00123
+                            sonalan(wfsayac).Cells(x1 + (seri - 1) * ilkalan(wfsayac).Rows.Count - (seri - 1), 3) = -0.00123
                         Else
-                            sonalan(wfsayac).Cells(x1 + (zz - 1) * ilkalan(wfsayac).Rows.Count - (zz - 1), 3) = 0.00123
+                            sonalan(wfsayac).Cells(x1 + (seri - 1) * ilkalan(wfsayac).Rows.Count - (seri - 1), 3) = 0.00123
                         End If
                     End If
                 End If

@@ -3,23 +3,21 @@ Imports System.Drawing
 Imports Microsoft.Office.Interop.Excel
 Partial Module Waterfall
     Dim sira As Integer
-    Dim gg As String
-    Dim wa, wb, wc, wd, ppp, max1, min1 As Integer
+    Dim satirsayisi, formulno As Integer
     Dim wfsayfa As Worksheet
     Dim yenisayfa As Worksheet
     Private WithEvents graf1 As Chart, graf2 As Chart, graf3 As Chart, graf4 As Chart, graf5 As Chart, graf6 As Chart, graf7 As Chart, graf8 As Chart, graf9 As Chart, graf10 As Chart, graf11 As Chart, graf12 As Chart, graf13 As Chart, graf14 As Chart, graf15 As Chart, graf16 As Chart, graf17 As Chart, graf18 As Chart, graf19 As Chart, graf20 As Chart, graf21 As Chart, graf22 As Chart, graf23 As Chart, graf24 As Chart, graf25 As Chart, graf26 As Chart, graf27 As Chart, graf28 As Chart, graf29 As Chart, graf30 As Chart, graf31 As Chart, graf32 As Chart, graf33 As Chart, graf34 As Chart, graf35 As Chart, graf36 As Chart, graf37 As Chart, graf38 As Chart, graf39 As Chart, graf40 As Chart, graf41 As Chart, graf42 As Chart, graf43 As Chart, graf44 As Chart, graf45 As Chart, graf46 As Chart, graf47 As Chart, graf48 As Chart, graf49 As Chart
     Dim ilkalan(49) As Range
     Dim sonalan(49) As Range
     Dim rx1(49) As Color, rx2(49) As Color, rx3(49) As Color
-    Dim sx(49) As Range
+    Dim isaretler(49) As Range
     Dim ayak(20) As Integer
     Dim ay As Integer = 0
-    Dim ss As Integer = 0
+    Dim ilksira As Integer = 0
     Dim graf(49) As Chart
     Dim wfsayac As Integer = 0
     Dim sayilar(49, 100, 100) As Double
     Dim yazilar(49, 100, 3) As String
-    Dim wfsheetnew(49) As Worksheet
     Dim sonsayfa(49) As Worksheet, ilksayfa(49) As Worksheet
 
     Public Sub kontrol()

@@ -6,11 +6,11 @@ Imports Microsoft.Office.Core
 Partial Module Waterfall
 
     Public Sub yeniacilis()
-        Dim sayichart, bb, cc, dd, ee, gg As Integer
-        Dim chc, form1, form2, sayfa, erisim1, erisim2 As String
+        Dim sayfasayisi, kaynaksonu, tablosonu, arti, unlem, grafiksayisi As Integer
+        Dim adres, kaynakformul, tabloformul, sayfa, sayac, grafikadi As String
         If Ek1.varmi Then
-            sayichart = Globals.ThisAddIn.Application.Worksheets.Count
-            For i = 1 To sayichart
+            sayfasayisi = Globals.ThisAddIn.Application.Worksheets.Count
+            For i = 1 To sayfasayisi
                 ' If several sheets match, the last one decides sira and yenisayfa. If none match,
                 ' yenisayfa keeps its earlier value.
                 If Globals.ThisAddIn.Application.Worksheets(i).name = "…" Then
@@ -29,52 +29,52 @@ Partial Module Waterfall
                 If String.IsNullOrEmpty(yenisayfa.Cells(i, 1).value) Then
                     i = 100
                 Else
-                    erisim1 = yenisayfa.Cells(i, 1).value
-                    erisim2 = yenisayfa.Cells(i, 2).value
-                    form1 = yenisayfa.Cells(i, 3).formula
-                    form2 = yenisayfa.Cells(i, 4).formula
+                    sayac = yenisayfa.Cells(i, 1).value
+                    grafikadi = yenisayfa.Cells(i, 2).value
+                    kaynakformul = yenisayfa.Cells(i, 3).formula
+                    tabloformul = yenisayfa.Cells(i, 4).formula
                     ' The column A text converts implicitly to Integer and becomes the slot that
                     ' indexes every per-chart array, so those arrays must already be sized to hold
                     ' it.
-                    wfsayac = erisim1
+                    wfsayac = sayac
                     ' Columns E to G hold packed ARGB integers, one per colour.
                     rx1(wfsayac) = Color.FromArgb(Convert.ToInt32(yenisayfa.Cells(i, 5).value))
                     rx2(wfsayac) = Color.FromArgb(Convert.ToInt32(yenisayfa.Cells(i, 6).value))
                     rx3(wfsayac) = Color.FromArgb(Convert.ToInt32(yenisayfa.Cells(i, 7).value))
-                    bb = form1.Length - 1
-                    cc = form2.Length - 1
+                    kaynaksonu = kaynakformul.Length - 1
+                    tablosonu = tabloformul.Length - 1
                     ' Scanning starts at index 1, so the first character (the "=" of a formula) is
-                    ' never matched. dd and ee end on the last "+" and the last "!". They are not
-                    ' reset per row, so a formula missing either character reuses the previous
+                    ' never matched. arti and unlem end on the last "+" and the last "!". They are
+                    ' not reset per row, so a formula missing either character reuses the previous
                     ' row's position.
-                    For j = 1 To bb
-                        If form1(j) = "+" Then
-                            dd = j
+                    For j = 1 To kaynaksonu
+                        If kaynakformul(j) = "+" Then
+                            arti = j
                         End If
-                        If form1(j) = "!" Then
-                            ee = j
+                        If kaynakformul(j) = "!" Then
+                            unlem = j
                         End If
                     Next
                     ' Drops the first two characters and keeps the rest, so a formula of length 8
                     ' yields its last 6 characters.
-                    form2 = form2.Substring(2, cc - 1)
-                    ' Worked example: for "=0+Data!A1:B5" (length 13, bb 12), dd is 2 and ee is 7,
-                    ' which gives sheet "Data" and range "A1:B5". A sheet name that itself
-                    ' contains "+" or "!" splits in the wrong place. A name with spaces comes
+                    tabloformul = tabloformul.Substring(2, tablosonu - 1)
+                    ' Worked example: for "=0+Data!A1:B5" (length 13, kaynaksonu 12), arti is 2 and
+                    ' unlem is 7, which gives sheet "Data" and range "A1:B5". A sheet name that
+                    ' itself contains "+" or "!" splits in the wrong place. A name with spaces comes
                     ' quoted, as in "=+'Sales data'!A1:B5", and loses its quotes.
-                    sayfa = form1.Substring(dd + 1, ee - dd - 1).Trim("'"c)
-                    chc = form1.Substring(ee + 1, bb - ee)
+                    sayfa = kaynakformul.Substring(arti + 1, unlem - arti - 1).Trim("'"c)
+                    adres = kaynakformul.Substring(unlem + 1, kaynaksonu - unlem)
                     ilksayfa(wfsayac) = Globals.ThisAddIn.Application.Worksheets(sayfa)
-                    ilkalan(wfsayac) = Globals.ThisAddIn.Application.Worksheets(sayfa).range(chc)
+                    ilkalan(wfsayac) = Globals.ThisAddIn.Application.Worksheets(sayfa).range(adres)
                     sonsayfa(wfsayac) = Globals.ThisAddIn.Application.Worksheets("…")
-                    sonalan(wfsayac) = Globals.ThisAddIn.Application.Worksheets("…").range(form2)
-                    For j = 1 To sayichart
-                        gg = Globals.ThisAddIn.Application.Worksheets(j).chartobjects.count
-                        If Not gg = 0 Then
-                            For k = 1 To gg
+                    sonalan(wfsayac) = Globals.ThisAddIn.Application.Worksheets("…").range(tabloformul)
+                    For j = 1 To sayfasayisi
+                        grafiksayisi = Globals.ThisAddIn.Application.Worksheets(j).chartobjects.count
+                        If Not grafiksayisi = 0 Then
+                            For k = 1 To grafiksayisi
                                 ' Every chart object on every sheet is compared, so if two share
                                 ' the name from column B, the last one found wins.
-                                If Globals.ThisAddIn.Application.Worksheets(j).chartobjects(k).name = erisim2 Then
+                                If Globals.ThisAddIn.Application.Worksheets(j).chartobjects(k).name = grafikadi Then
                                     ' ActiveChart only returns a chart that is selected, so the
                                     ' sheet is activated and the object selected first. The sheet
                                     ' of the last match is left active.
@@ -344,41 +344,38 @@ Partial Module Waterfall
     End Sub
     ''' <summary>
     ''' Works on slot wfsayac, whichever slot was set last. The range's first column holds labels
-    ''' and its second holds values. Row 1 is skipped, and the last row wc is the total.
+    ''' and its second holds values. Row 1 is skipped, and the last row satirsayisi is the total.
     ''' </summary>
     Public Sub adim2()
         ' Bounds run from 0 to 50, so the source range may have at most 50 rows.
         Dim carp(50, 2) As Double
-        wa = ilkalan(wfsayac).Row
-        wb = ilkalan(wfsayac).Column
-        wc = ilkalan(wfsayac).Rows.Count
-        wd = ilkalan(wfsayac).Columns.Count
-        For j = 2 To wc - 1
+        satirsayisi = ilkalan(wfsayac).Rows.Count
+        For j = 2 To satirsayisi - 1
             ' (1)(j) is the cell in row j of the first column, and (2)(j) is the same row of the
             ' second column.
             yazilar(wfsayac, j, 1) = ilkalan(wfsayac)(1)(j).value
         Next
-        For j = 2 To wc
+        For j = 2 To satirsayisi
             ' carp(j, 1) stays zero, so column 1 of sayilar below is simply each row's value.
             carp(j, 1) = 0
             carp(j, 2) = ilkalan(wfsayac)(2)(j).value
         Next
         ' The total row's label goes through ToString, so that cell must not be empty.
-        yazilar(wfsayac, wc, 1) = ilkalan(wfsayac)(1)(wc).value.ToString
-        For j = 2 To wc - 1
+        yazilar(wfsayac, satirsayisi, 1) = ilkalan(wfsayac)(1)(satirsayisi).value.ToString
+        For j = 2 To satirsayisi - 1
             sayilar(wfsayac, j, 1) = carp(j, 2) - carp(j, 1)
         Next
-        For j = 1 To wc
+        For j = 1 To satirsayisi
             yazilar(wfsayac, j, 2) = "-"
         Next
-        For j = 2 To wc - 1
+        For j = 2 To satirsayisi - 1
             ' Running total. Row 1 is never written here, so the sum starts from whatever
             ' sayilar(.., 1, 2) holds, which is zero for a fresh array. Example: values 10, -25, 5
             ' give totals 10, -15, -10.
             sayilar(wfsayac, j, 2) = sayilar(wfsayac, j - 1, 2) + sayilar(wfsayac, j, 1)
         Next
-        sayilar(wfsayac, wc, 3) = ilkalan(wfsayac)(2)(wc).value
-        For j = 2 To wc - 1
+        sayilar(wfsayac, satirsayisi, 3) = ilkalan(wfsayac)(2)(satirsayisi).value
+        For j = 2 To satirsayisi - 1
             ' A negative product means the total crossed zero between rows: "A" when it turns
             ' positive, "B" when it turns negative. A zero on either side is not a crossing. With
             ' values 10, -25, 5, row 3 gets "B" (10 then -15).
@@ -390,7 +387,7 @@ Partial Module Waterfall
                 End If
             End If
         Next
-        For j = 2 To wc - 1
+        For j = 2 To satirsayisi - 1
             ' The step's size takes the sign of the running total, not of the step itself. Step
             ' -25 at total -15 gives -25, and step 5 at total -10 gives -5. A total of exactly
             ' zero counts as negative.
@@ -400,26 +397,26 @@ Partial Module Waterfall
                 sayilar(wfsayac, j, 4) = -Math.Abs(sayilar(wfsayac, j, 1))
             End If
         Next
-        ' ppp is set to 4 only once, before the loop, so a row that matches none of the tests
+        ' formulno is set to 4 only once, before the loop, so a row that matches none of the tests
         ' below keeps the previous row's choice. Later tests override earlier ones.
-        ppp = 4
-        For k = 2 To wc - 1
+        formulno = 4
+        For k = 2 To satirsayisi - 1
             If Not yazilar(wfsayac, k, 2) = "-" Then
-                ppp = 1
+                formulno = 1
             End If
             If sayilar(wfsayac, k - 1, 2) = 0 Then
-                ppp = 5
+                formulno = 5
             End If
             ' This only catches a fall to zero from a positive total. Reaching zero from a
-            ' negative total leaves ppp unchanged.
+            ' negative total leaves formulno unchanged.
             If sayilar(wfsayac, k, 2) = 0 Then
                 If sayilar(wfsayac, k - 1, 2) > 0 Then
-                    ppp = 6
+                    formulno = 6
                 End If
             End If
-            ' Within this loop ppp only takes 4, 1, 5 or 6, so Cases 2 and 3 are never chosen
+            ' Within this loop formulno only takes 4, 1, 5 or 6, so Cases 2 and 3 are never chosen
             ' here.
-            Select Case ppp
+            Select Case formulno
                 Case 1
                     formul1(k)
                 Case 2
