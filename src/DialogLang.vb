@@ -24,8 +24,7 @@ Public Class DialogLang
         End If
         If ulke <> ComboBox2.Text Then
             ' The combo text is used as the page name, so the entries must match the page names.
-            Dim url As String = "http://www.addin.example/pano/" & ComboBox2.Text & ".htm"
-            ThisAddIn.form1_1.WebBrowser1.Document.Window.Frames(0).Navigate(url)
+            ThisAddIn.form1_1.WebBrowser1.Document.Window.Frames(0).Navigate("http://www.addin.example/pano/" & ComboBox2.Text & ".htm")
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\JalsaTia", "JalsaTiaValue3", ComboBox2.Text)
         End If
         Me.Visible = False

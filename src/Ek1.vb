@@ -78,7 +78,7 @@ Module Ek1
         Dim l As Integer
         Dim t As Integer
         Dim p As Integer
-        Dim yör As Boolean = True
+        Dim sonuc As Boolean = True
         If m = "gantt1" Then
             ' Row 1 is skipped. Column 2 must hold a date and column 3 a number.
             For i = 2 To x.rows.count
@@ -89,7 +89,7 @@ Module Ek1
                     ' time at 00:00.
                     x(i, 2).value = h.Date
                 Else
-                    yör = False
+                    sonuc = False
                 End If
             Next
         ElseIf m = "gantt2" Then
@@ -101,7 +101,7 @@ Module Ek1
                         x(k, l).value = h.Date
 
                     Else
-                        yör = False
+                        sonuc = False
                     End If
                 Next
             Next
@@ -113,7 +113,7 @@ Module Ek1
 
 
                 Else
-                    yör = False
+                    sonuc = False
                 End If
 
             Next
@@ -123,7 +123,7 @@ Module Ek1
                 For s = 2 To x.columns.count
                     If IsNumeric(x(p, s).value) Then
                     Else
-                        yör = False
+                        sonuc = False
                     End If
                 Next
             Next
@@ -135,12 +135,12 @@ Module Ek1
                 For s = 2 To x.columns.count
                     If IsNumeric(x(p, s).value) Then
                     Else
-                        yör = False
+                        sonuc = False
                     End If
                 Next
             Next
         End If
-        Return (yör)
+        Return sonuc
 
     End Function
     Sub koru(ByVal s As Excel.Worksheet)
@@ -149,14 +149,11 @@ Module Ek1
     End Sub
 
     Function varmi()
-        Dim sheet As Integer
-
-        Dim ekh As Boolean = False
-        sheet = Globals.ThisAddIn.Application.worksheets.Count
-        For i = 1 To sheet
-            If Globals.ThisAddIn.Application.worksheets(i).name = "…" Then ekh = True
+        Dim bulundu As Boolean = False
+        For i = 1 To Globals.ThisAddIn.Application.worksheets.Count
+            If Globals.ThisAddIn.Application.worksheets(i).name = "…" Then bulundu = True
         Next
-        Return ekh
+        Return bulundu
 
     End Function
 End Module

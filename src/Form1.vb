@@ -1,9 +1,8 @@
 Imports System.Windows.Forms
 Public Class Form1
 
-    Dim x As Integer = 0
     Dim url As String
-    Dim y As Integer = 0
+    Dim yuklendi As Integer = 0
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Top = 55
@@ -15,18 +14,16 @@ Public Class Form1
     ''' get a click handler on each run.
     ''' </summary>
     Private Sub WebBrowser1_DocumentCompleted(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
-        Dim deneme As HtmlElementCollection = WebBrowser1.Document.Window.Frames(1).Document.Links
-        Dim links As HtmlElementCollection = WebBrowser1.Document.Window.Frames(0).Document.Links
-        For Each link As HtmlElement In deneme
+        For Each link As HtmlElement In WebBrowser1.Document.Window.Frames(1).Document.Links
             link.AttachEventHandler("onclick", New EventHandler(AddressOf LinkClicked1))
         Next
-        For Each link As HtmlElement In links
+        For Each link As HtmlElement In WebBrowser1.Document.Window.Frames(0).Document.Links
             link.AttachEventHandler("onclick", New EventHandler(AddressOf LinkClicked2))
         Next
-        ' Navigating frame 0 raises this event again, so the y flag makes the saved page load only
-        ' once.
-        If y = 0 Then
-            y = 1
+        ' Navigating frame 0 raises this event again, so the yuklendi flag makes the saved page
+        ' load only once.
+        If yuklendi = 0 Then
+            yuklendi = 1
             WebBrowser1.Document.Window.Frames(0).Navigate("http://www.panorama.example/pano/" + My.Computer.Registry.GetValue("HKEY_CURRENT_USER\JalsaTia", "JalsaTiaValue3", Nothing) + ".htm")
 
         End If
@@ -37,12 +34,10 @@ Public Class Form1
     ''' Keeps the clicked link's href so NewWindow can open it.
     ''' </summary>
     Private Sub LinkClicked1(ByVal sender As Object, ByVal e As EventArgs)
-        Dim HE As HtmlElement = WebBrowser1.Document.Window.Frames(1).Document.ActiveElement
-        url = HE.GetAttribute("href")
+        url = WebBrowser1.Document.Window.Frames(1).Document.ActiveElement.GetAttribute("href")
     End Sub
     Private Sub LinkClicked2(ByVal sender As Object, ByVal e As EventArgs)
-        Dim He As HtmlElement = WebBrowser1.Document.Window.Frames(0).Document.ActiveElement
-        url = He.GetAttribute("href")
+        url = WebBrowser1.Document.Window.Frames(0).Document.ActiveElement.GetAttribute("href")
     End Sub
     Private Sub WebBrowser1_NewWindow(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles WebBrowser1.NewWindow
         ' With no recorded link the new window is not cancelled; only absolute http or https

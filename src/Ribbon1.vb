@@ -148,7 +148,7 @@ Public Class Ribbon1
             ThisAddIn.menuacik = True
             d4.CreateControl()
             d4.Visible = True
-            Globals.ThisAddIn.Application.CutCopyMode = CType(True, Microsoft.Office.Interop.Excel.XlCutCopyMode)
+            Globals.ThisAddIn.Application.CutCopyMode = True
             Try
                 d4.Label2.Text = Globals.ThisAddIn.Application.Selection.address
                 Globals.ThisAddIn.Application.Selection.copy()
