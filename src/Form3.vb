@@ -18,15 +18,15 @@ Public Class Form3
     End Sub
 
     ''' <summary>
-    ''' Both branches set AOT before calling sekiz.
+    ''' Both branches set AOT before calling sabitle.
     ''' </summary>
     Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
         If CheckBox1.Checked Then
             ThisAddIn.AOT = True
-            Call Globals.ThisAddIn.sekiz()
+            Call Globals.ThisAddIn.sabitle()
         Else
             ThisAddIn.AOT = False
-            Call Globals.ThisAddIn.sekiz()
+            Call Globals.ThisAddIn.sabitle()
         End If
     End Sub
    

@@ -192,17 +192,17 @@ Public Class Ribbon1
             If Not brw1 Then
                 ' The first click shows the pane and calls yenitab once. Later clicks only toggle
                 ' visibility.
-                ThisAddIn.f2.Show(ThisAddIn.ynp)
+                ThisAddIn.form3_1.Show(ThisAddIn.excelpenceresi)
                 Globals.ThisAddIn.yenitab()
                 brw1 = True
                 brw2 = True
 
             Else
                 If brw2 Then
-                    ThisAddIn.f2.Visible = False
+                    ThisAddIn.form3_1.Visible = False
                     brw2 = False
                 Else
-                    ThisAddIn.f2.Visible = True
+                    ThisAddIn.form3_1.Visible = True
                     brw2 = True
                 End If
             End If

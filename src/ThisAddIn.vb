@@ -9,21 +9,21 @@ Partial Public Class ThisAddIn
 
     Public Shared menuacik As Boolean = False
     Public Shared form1_1 As New Form1
-    Public Shared f2 As New Form3
-    Public Shared ynp As NativeWindow
+    Public Shared form3_1 As New Form3
+    Public Shared excelpenceresi As NativeWindow
     Public Shared AOT As Boolean = False
 
     ''' <summary>Applies the stored language (English when none) and takes Excel's window as owner.</summary>
     Private Sub ThisAddIn_Startup(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Startup
-        ynp = New NativeWindow
-        ynp.AssignHandle(New IntPtr(Application.Hwnd))
+        excelpenceresi = New NativeWindow
+        excelpenceresi.AssignHandle(New IntPtr(Application.Hwnd))
         Dim dil As String = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\JalsaTia", "JalsaTiaValue2", Nothing))
         If String.IsNullOrEmpty(dil) Then dil = "en"
         dil2(dil)
     End Sub
 
     Private Sub ThisAddIn_Shutdown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shutdown
-        ynp.ReleaseHandle()
+        excelpenceresi.ReleaseHandle()
     End Sub
 
     ''' <summary>While a chart dialog is open, its address label follows the selection.</summary>
@@ -48,15 +48,15 @@ Partial Public Class ThisAddIn
         Dim sekme As New TabPage
         Dim tarayici As New WebBrowser
         tarayici.Dock = DockStyle.Fill
-        sekme.Text = "JalsaTia " & (f2.TabControl1.TabCount + 1).ToString
+        sekme.Text = "JalsaTia " & (form3_1.TabControl1.TabCount + 1).ToString
         sekme.Controls.Add(tarayici)
-        f2.TabControl1.TabPages.Add(sekme)
-        f2.TabControl1.SelectedTab = sekme
+        form3_1.TabControl1.TabPages.Add(sekme)
+        form3_1.TabControl1.SelectedTab = sekme
     End Sub
 
     ''' <summary>Pins the browser window over other windows while AOT is set.</summary>
-    Public Sub sekiz()
-        f2.TopMost = AOT
+    Public Sub sabitle()
+        form3_1.TopMost = AOT
     End Sub
 
     ''' <summary>Only Button18_Click calls this, and no ribbon control raises that handler; it exists for the build.</summary>
@@ -139,9 +139,9 @@ Partial Public Class ThisAddIn
         r.d6.OK_Button.Text = rm.GetString("ok")
         r.d6.Cancel_Button.Text = rm.GetString("cancel")
         If dil <> "ar" Then
-            f2.Button1.Text = rm.GetString("pxb1")
-            f2.Button2.Text = rm.GetString("pxb2")
-            f2.CheckBox1.Text = rm.GetString("pxb3")
+            form3_1.Button1.Text = rm.GetString("pxb1")
+            form3_1.Button2.Text = rm.GetString("pxb2")
+            form3_1.CheckBox1.Text = rm.GetString("pxb3")
         End If
     End Sub
 End Class

@@ -30,7 +30,7 @@ Public Class AddInTests
         Assert.Same(ribbon.Button1, window.FindButton(ribbon.Button1.Label))
         Assert.Equal(Global.JalsaTia.My.Resources.langde.dwf1, ribbon.d1.Text)
         Assert.Equal(Global.JalsaTia.My.Resources.langde.sts1, ribbon.d6.Label1.Text)
-        Assert.Equal(Global.JalsaTia.My.Resources.langde.pxb1, ThisAddIn.f2.Button1.Text)
+        Assert.Equal(Global.JalsaTia.My.Resources.langde.pxb1, ThisAddIn.form3_1.Button1.Text)
         window.Close()
     End Sub
 
@@ -49,7 +49,7 @@ Public Class AddInTests
     Sub PXB_ShowsTheBrowserOwnedByExcelAndManagesItsTabs()
         Dim window = Host.Start()
         Dim ribbon = Globals.Ribbons.Ribbon1
-        Dim browser = ThisAddIn.f2
+        Dim browser = ThisAddIn.form3_1
         Host.Click(ribbon.Button16)
         Assert.True(browser.Visible)
         Assert.Same(window, browser.Owner)

@@ -89,7 +89,7 @@ Public Class XtrasTests
         Assert.Equal(0, Host.Sheet.Range("F3").FormatConditions.Count)
         Assert.False(CType(Host.Sheet.PivotTables("Pivot1"), PivotTable).InGridDropZones)
         Assert.Equal(1, Host.App.Worksheets.Count)
-        Assert.False(ThisAddIn.f2.Visible)
+        Assert.False(ThisAddIn.form3_1.Visible)
         window.Close()
     End Sub
 End Class
